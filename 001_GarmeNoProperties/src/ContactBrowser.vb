@@ -1,0 +1,317 @@
+Imports System.Text.RegularExpressions
+Imports DomainsInfo.DomainsInfo
+Imports DomainsInfo
+
+''' <summary>
+''' Panel that lists directory contacts and lets the user open, edit, delete and re-sort them. Every
+''' directory call uses the fields below, so they must be set before any menu action runs.
+''' </summary>
+Public Class ContactBrowser
+
+#Region "initialize"
+
+    ''' <summary>
+    ''' _Domain is used for reading and writing attributes, while _LdapLocation is used only for
+    ''' delete. All three credentials are passed on every call.
+    ''' </summary>
+    Friend _Domain As String
+    Friend _Username As String
+    Friend _Password As String
+    Friend _Status As String
+    Friend _LdapLocation As String
+
+    ''' <summary>
+    ''' The designer does not set AutoArrange, so the constructor fixes its start state. That state
+    ''' matches the unchecked menu item.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+
+        ' settings this to true will make the listview organizes the items 
+        ' automatically as space permits.
+        Me.listView1.AutoArrange = False
+    End Sub
+
+#End Region
+
+#Region " Methods "
+
+
+    Private Sub CloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub SaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub LargeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Me.listView1.View = View.Tile
+    End Sub
+
+    Private Sub SmallToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    ''' <summary>
+    ''' The menu check mark is flipped together with the property, so the two stay in step.
+    ''' </summary>
+    Private Sub AutoArrangeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If Me.listView1.AutoArrange = True Then
+            Me.listView1.AutoArrange = False
+            Me.AutoArrangeToolStripMenuItem.Checked = False
+        Else
+            Me.listView1.AutoArrange = True
+            Me.AutoArrangeToolStripMenuItem.Checked = True
+        End If
+    End Sub
+
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub CtmOpen_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        ' Does nothing without a selection. Double-click on the list is routed here too.
+        If Me.listView1.SelectedItems.Count > 0 Then
+            Dim cUser As New ContactDialog(False, String.Empty)
+
+            System.Windows.Forms.Cursor.Current = Cursors.AppStarting
+
+            cUser.txtFN.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.FirstName, _
+             Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+            cUser.txtInitials.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Intials, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtLN.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.LastName, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtDisplayName.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.DisplayName, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtDescription.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Description, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtOffice.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Office, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtPhone.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Phone, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtEmail.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Email, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtURL.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Url, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtAddress.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Street_Address, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtPoBox.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.PO_Box, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            ' "l" and "c" are passed as raw attribute names. The save path at 502 and 508 must use
+            ' the same names.
+            cUser.txtCity.Text = ActiveDirectoryAttributes.GetStringProperty("l", _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtState.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.State, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtPostal.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Postal_Code, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.cmbCountry.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Country, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString _
+            + "," + ActiveDirectoryAttributes.GetStringProperty("c", _
+             Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtHomePhone.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Home_Phone, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtPager.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Pager, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtMobile.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.MobilePhone, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtFax.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Fax, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtSipPhone.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.SIP_Phone, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            ' split the combined user attributes (msn, skype and others)
+            Try
+                Dim userAttributeValues As String() = Regex.Split(ActiveDirectoryAttributes.GetStringProperty(UserAttributes.UserAttributes, _
+                Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString, "@@")
+                cUser.txtMSN.Text = userAttributeValues(0).ToString
+                cUser.txtSkype.Text = userAttributeValues(1).ToString
+                cUser.txtYM.Text = userAttributeValues(2).ToString
+                cUser.dtpBirthday.Text = userAttributeValues(3).ToString
+                cUser.txtCarPark.Text = userAttributeValues(4).ToString
+                cUser.txtNric.Text = userAttributeValues(5).ToString
+                cUser.txtCompanyReg.Text = userAttributeValues(6).ToString
+                cUser.txtCompanyType.Text = userAttributeValues(7).ToString
+                cUser.txtCarplate.Text = userAttributeValues(8).ToString
+            Catch
+            End Try
+
+            cUser.txtCompany.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Company, _
+                     Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtTitle.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Title, _
+                     Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtDepartment.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Department, _
+                     Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            cUser.txtNotes.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Notes, _
+                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+
+            cUser.ShowDialog(Me)
+
+            ' Only OK writes anything back. Cancel discards all edits.
+            If cUser.DialogResult = Windows.Forms.DialogResult.OK Then
+                _Status = "Commiting the changes to account " _
+                + Me.listView1.SelectedItems(0).Text.ToString + "..."
+                Try
+                    System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+                    SaveChanges(UserAttributes.FirstName, cUser.txtFN.Text.ToString)
+                    SaveChanges(UserAttributes.Intials, cUser.txtInitials.Text.ToString)
+                    SaveChanges(UserAttributes.LastName, cUser.txtLN.Text.ToString)
+                    SaveChanges(UserAttributes.DisplayName, cUser.txtDisplayName.Text.ToString)
+                    SaveChanges(UserAttributes.Description, cUser.txtDescription.Text.ToString)
+                    SaveChanges(UserAttributes.Office, cUser.txtOffice.Text.ToString)
+                    SaveChanges(UserAttributes.Phone, cUser.txtPhone.Text.ToString)
+                    SaveChanges(UserAttributes.Email, cUser.txtEmail.Text.ToString)
+                    SaveChanges(UserAttributes.Url, cUser.txtURL.Text.ToString)
+                    SaveChanges(UserAttributes.Street_Address, cUser.txtAddress.Text.ToString)
+                    SaveChanges(UserAttributes.PO_Box, cUser.txtPoBox.Text.ToString)
+                    SaveChanges("l", cUser.txtCity.Text.ToString)
+                    SaveChanges(UserAttributes.State, cUser.txtState.Text.ToString)
+                    SaveChanges(UserAttributes.Postal_Code, cUser.txtPostal.Text.ToString)
+                    ' Assumes the code is exactly the last two characters after a comma. For
+                    ' "France,FR" (length 9), Country gets Substring(0, 6) = "France" and c gets
+                    ' Substring(7, 2) = "FR". When both parts are empty the text is just "," and
+                    ' nothing is saved.
+                    If cUser.cmbCountry.Text.Length > 3 Then
+                        SaveChanges(UserAttributes.Country, cUser.cmbCountry.Text.ToString.Substring(0, _
+                                    cUser.cmbCountry.Text.Length - 3))
+                        SaveChanges("c", cUser.cmbCountry.Text.ToString.Substring( _
+                                            cUser.cmbCountry.Text.Length - 2, 2))
+                    End If
+                    SaveChanges(UserAttributes.Home_Phone, cUser.txtHomePhone.Text.ToString)
+                    SaveChanges(UserAttributes.Pager, cUser.txtPager.Text.ToString)
+                    SaveChanges(UserAttributes.MobilePhone, cUser.txtMobile.Text.ToString)
+                    SaveChanges(UserAttributes.Fax, cUser.txtFax.Text.ToString)
+                    SaveChanges(UserAttributes.SIP_Phone, cUser.txtSipPhone.Text.ToString)
+
+                    ' string up the user data 
+                    Dim userdata As String = String.Empty
+                    ' Every value is followed by "@@", including the last. A split on read
+                    ' therefore gives one trailing empty part, and indexes 0-8 still line up.
+                    userdata = cUser.txtMSN.Text.ToString + "@@"
+                    userdata += cUser.txtSkype.Text.ToString + "@@"
+                    userdata += cUser.txtYM.Text.ToString + "@@"
+                    userdata += cUser.dtpBirthday.Text.ToString + "@@"
+                    userdata += cUser.txtCarPark.Text.ToString + "@@"
+                    userdata += cUser.txtNric.Text.ToString + "@@"
+                    userdata += cUser.txtCompanyReg.Text.ToString + "@@"
+                    userdata += cUser.txtCompanyType.Text.ToString + "@@"
+                    userdata += cUser.txtCarplate.Text.ToString + "@@"
+                    SaveChanges(UserAttributes.UserAttributes, userdata.ToString)
+
+                    SaveChanges(UserAttributes.Company, cUser.txtCompany.Text.ToString)
+                    SaveChanges(UserAttributes.Title, cUser.txtTitle.Text.ToString)
+                    SaveChanges(UserAttributes.Department, cUser.txtDepartment.Text.ToString)
+                    SaveChanges(UserAttributes.Notes, cUser.txtNotes.Text.ToString)
+
+                    System.Windows.Forms.Cursor.Current = Cursors.Default
+                    ' SaveChanges swallows its own errors, so "done." is set even if single
+                    ' attributes failed. Only errors outside SaveChanges reach the catch below.
+                    _Status = "done."
+                Catch ex As Exception
+                    _Status = "error."
+                    MessageBox.Show(ex.ToString, String.Empty, MessageBoxButtons.OK, _
+                     MessageBoxIcon.Error)
+                End Try
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Empty values are skipped, so clearing a field in the dialog leaves the stored value
+    ''' unchanged. The target account is read from the current selection at call time.
+    ''' </summary>
+    Private Sub SaveChanges(ByVal userAttribute As String, ByVal userAttributeValue As String)
+        If userAttributeValue.Length > 0 Then
+            Try
+                ActiveDirectoryAttributes.SetStringProperty(userAttribute.ToString, userAttributeValue.ToString, _
+                             Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password)
+            Catch : End Try
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Any error is swallowed silently, including the one thrown when nothing is selected.
+    ''' </summary>
+    Private Sub CtmDelete_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        Try
+            Dim result As DialogResult = MessageBox.Show("Are you sure, you want remove the account " _
+                        + Me.listView1.SelectedItems(0).Text.ToString + " from the domain's central address book?", _
+                        String.Empty, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+
+            If result = DialogResult.Yes Then
+                ' The contact is deleted in the directory first. The list item is removed only if
+                ' that call returns without error.
+                Dim ldapEngine As New ContactDirectory(_LdapLocation, _Username, _Password)
+                ldapEngine.DeleteContact(listView1.SelectedItems(0).Text)
+                Me.listView1.SelectedItems(0).Remove()
+            End If
+
+        Catch
+        End Try
+
+    End Sub
+
+    Private Sub CtmClose_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub CtmRefresh_Click(ByVal sender As Object, ByVal e As EventArgs)
+        ' Refresh only repaints the list. Items are not reloaded from the directory.
+        Me.listView1.Refresh()
+        Me.listView1.Focus()
+    End Sub
+
+    Private Sub GroupsByLettersToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+        ' Toggles the A-Z grouping. The designer starts with groups hidden.
+        If Me.listView1.ShowGroups = False Then
+            Me.listView1.ShowGroups = True
+        Else
+            Me.listView1.ShowGroups = False
+        End If
+
+    End Sub
+
+    Private Sub OrderByToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+        ' Any order other than Ascending, including None, switches to Ascending. The designer
+        ' starts at Ascending, so the first click gives Descending.
+        If Me.listView1.Sorting = SortOrder.Ascending Then
+            Me.listView1.Sorting = SortOrder.Descending
+        Else
+            Me.listView1.Sorting = SortOrder.Ascending
+        End If
+    End Sub
+
+#End Region
+
+End Class
