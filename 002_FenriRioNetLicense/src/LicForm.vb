@@ -34,9 +34,6 @@ Public Class LicForm
         End If
     End Sub
 
-    ''' <summary>
-    ''' The designer wires this handler to RegisterButton's Click, not StarTrialButton's.
-    ''' </summary>
     Private Sub LicStartTrailClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'Enable disable first
         Me.RegisterButton.Enabled = False
@@ -65,8 +62,8 @@ Public Class LicForm
     End Sub
 
     ''' <summary>
-    ''' The designer wires this handler to StarTrialButton's Click. UserTextBox must hold exactly 36
-    ''' characters and LicenseTextBox at least 4. Anything else only shows an error.
+    ''' UserTextBox must hold exactly 36 characters and LicenseTextBox at least 4. Anything else only
+    ''' shows an error.
     ''' </summary>
     Private Sub RegisterButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If Me.UserTextBox.Text.Length = 36 AndAlso Me.LicenseTextBox.Text.Length > 3 Then
@@ -210,7 +207,6 @@ Public Class LicForm
     End Sub
 
     Private Sub LinkLabel1LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        ' LinkData must be set, because ToString on Nothing throws.
         System.Diagnostics.Process.Start(e.Link.LinkData.ToString)
     End Sub
 

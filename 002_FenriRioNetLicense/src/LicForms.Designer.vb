@@ -36,7 +36,7 @@ Partial Class LicForm
         Me.RegisterButton.TabIndex = 2
         Me.RegisterButton.Text = Strings.SKYN_REGISTER
         Me.RegisterButton.UseVisualStyleBackColor = True
-        AddHandler Me.RegisterButton.Click, AddressOf Me.LicStartTrailClick
+        AddHandler Me.RegisterButton.Click, AddressOf Me.RegisterButtonClick
         '
         'StarTrialButton
         '
@@ -47,7 +47,7 @@ Partial Class LicForm
         Me.StarTrialButton.TabIndex = 3
         Me.StarTrialButton.Text = Strings.SKYN_START_TRIAL
         Me.StarTrialButton.UseVisualStyleBackColor = True
-        AddHandler Me.StarTrialButton.Click, AddressOf Me.RegisterButtonClick
+        AddHandler Me.StarTrialButton.Click, AddressOf Me.LicStartTrailClick
         '
         'CloseButton
         '
@@ -161,6 +161,7 @@ Partial Class LicForm
         Me.LinkLabel1.TabIndex = 14
         Me.LinkLabel1.TabStop = True
         Me.LinkLabel1.Text = "Get License Key"
+        Me.LinkLabel1.Links(0).LinkData = "http://licensing.vendor.example/"
         Me.LinkLabel1.VisitedLinkColor = System.Drawing.Color.Blue
         AddHandler Me.LinkLabel1.LinkClicked, AddressOf Me.LinkLabel1LinkClicked
         '
