@@ -118,4 +118,6 @@ Friend Class LicenseStore
     End Function
 
     Friend Shared _LicStatus As String = ""
+    ' The product the version service is asked about.
+    Friend Shared _prodName As String = "alririx"
 End Class

@@ -18,7 +18,7 @@ Public Class VersionCheckClient
     
     Public Sub New()
         MyBase.New
-        Me.ServiceUrl = Global.GarmeNo.Properties.My.MySettings.Default.Active_Directory_User_Manager_VelvotecWebVersion_VelvotecNewVersion
+        Me.ServiceUrl = Global.GarmeNo.Properties.Settings.Default.Active_Directory_User_Manager_VelvotecWebVersion_VelvotecNewVersion
         If (Me.IsLocalFileSystemWebService(Me.ServiceUrl) = true) Then
             Me.DefaultCredentialsEnabled = true
             Me.useDefaultCredentialsSetExplicitly = false

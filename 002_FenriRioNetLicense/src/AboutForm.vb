@@ -7,6 +7,8 @@ Public Partial Class AboutForm
     End Sub
 
     Private Sub AboutForm_Load(sender As Object, e As EventArgs)
+        labelAboutTitle.Text = Lic.ApplicationName
+        labelAboutVersion.Text = "Version " & Lic.RegVersion
     End Sub
 
 

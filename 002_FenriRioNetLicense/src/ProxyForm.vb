@@ -20,10 +20,10 @@ Friend Class ProxyForm
         Me.ShowInTaskbar = False
         Me.StartPosition = FormStartPosition.CenterScreen
         Me.ClientSize = New Size(300, 110)
-        Me.UserLabel.SetBounds(12, 15, 90, 13)
+        Me.UserLabel.SetBounds(12, 15, 90, 20)
         Me.UserLabel.Text = "Proxy user"
         Me.UserTextBox.SetBounds(108, 12, 180, 20)
-        Me.PasswordLabel.SetBounds(12, 41, 90, 13)
+        Me.PasswordLabel.SetBounds(12, 41, 90, 20)
         Me.PasswordLabel.Text = "Proxy password"
         Me.PasswordTextBox.SetBounds(108, 38, 180, 20)
         Me.PasswordTextBox.UseSystemPasswordChar = True
