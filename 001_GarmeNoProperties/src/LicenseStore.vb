@@ -25,10 +25,7 @@ Friend Class LicenseStore
         If Not Directory.Exists(folderPath) Then
             Directory.CreateDirectory(folderPath)
         End If
-        If File.Exists(folderPath & "\" & fileName.ToString()) Then
-            Return folderPath & "\" & fileName.ToString()
-        End If
-        Return String.Empty
+        Return folderPath & "\" & fileName.ToString()
     End Function
 
     Private Shared Function Decrypt(ByVal text As String) As String

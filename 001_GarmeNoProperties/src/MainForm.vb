@@ -64,7 +64,7 @@ Partial Public Class MainForm
 
     Private Sub LoadRegMigration()
 
-        Dim GetRegKeys As String() = System.Text.RegularExpressions.Regex.Split(LicenseStore._LicStatus.ToString(), "||")
+        Dim GetRegKeys As String() = System.Text.RegularExpressions.Regex.Split(LicenseStore._LicStatus.ToString(), "{}")
 
         If GetRegKeys.GetUpperBound(0) > 1 Then
             panel_Options1.txtUsername.Text = GetRegKeys(0).ToString()
@@ -254,9 +254,11 @@ Partial Public Class MainForm
 
         For Each ss As TreeNode In GetDomainRoot
             GetKeys = GetKeys + ss.Text.ToString() + "{}"
+            Dim path As String = ss.ToolTipText.ToString()
             For l As Integer = 0 To panel_Options1.comboBox1.Items.Count - 1 Step 1
-                GetKeys = GetKeys + ss.ToolTipText.ToString().Replace(panel_Options1.comboBox1.Items(l).ToString(), "{server}") + "{}"
+                path = path.Replace(panel_Options1.comboBox1.Items(l).ToString(), "{server}")
             Next
+            GetKeys = GetKeys + path + "{}"
         Next
         LicenseStore.WriteLicense(GetKeys.ToString())
     End Sub
@@ -576,7 +578,7 @@ Partial Public Class MainForm
 
                 If File.Exists(browser.SelectedPath + "\Corvant_Userbase.ini") Then
                     If System.Windows.Forms.MessageBox.Show("The file already exists in the folder, would you like to override the content", "Corvant Network", System.Windows.Forms.MessageBoxButtons.OKCancel) = System.Windows.Forms.DialogResult.OK Then
-                        File.Copy(LicenseStore.GetLicenseFilePath(), browser.SelectedPath + "\Veltra_Userbase.ini", True)
+                        File.Copy(LicenseStore.GetLicenseFilePath(), browser.SelectedPath + "\Corvant_Userbase.ini", True)
                     End If
                 Else
                     File.Copy(LicenseStore.GetLicenseFilePath(), browser.SelectedPath + "\Corvant_Userbase.ini", True)
@@ -593,9 +595,7 @@ Partial Public Class MainForm
         dlg.Filter = "Veltra_Userbase.ini|*.ini"
         If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-            Dim GetFolderPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) + "\" + Application.ProductName.ToString()
-            Dim GetFileName As String = "Corvant_Userbase.ini"
-            Dim sPath As String = GetFolderPath + "\" + GetFileName
+            Dim sPath As String = LicenseStore.GetLicenseFilePath()
 
             If File.Exists(sPath) Then
                 If System.Windows.Forms.MessageBox.Show("The file already exists in the folder, would you like to override the content", "Corvant Network Drive", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Exclamation) = System.Windows.Forms.DialogResult.Yes Then
