@@ -26,6 +26,15 @@ Public Class NodeSelectionForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono destroys a dialog's handles when ShowDialog returns, and a TreeView without a handle
+    ''' reports no selected node. Taken out of the closed form, the tree keeps its handle, and the
+    ''' caller reads the chosen node.
+    ''' </summary>
+    Private Sub NodeSelectionForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Controls.Remove(Me.treeView1)
+    End Sub
+
     Private Sub button_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.DialogResult = DialogResult.Cancel
     End Sub

@@ -19,7 +19,8 @@ Friend Module Ui
 
     ''' <summary>
     ''' Runs the caller's code and hands each modal window that opens meanwhile, in turn, to the
-    ''' next step, then closes it with Cancel if the step left it open. Returns each window's title
+    ''' next step, then closes it with Cancel if the step left it open; a step that opens windows
+    ''' itself answers them with an Answer of its own. Returns each window's title
     ''' and, for a message box, its text, as "title|text".
     ''' </summary>
     Friend Function Answer(ByVal run As Action, ByVal ParamArray steps As Action(Of Form)()) As List(Of String)
@@ -29,10 +30,12 @@ Friend Module Ui
         AddHandler timer.Tick, Sub()
                                    Dim modal As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) Not seen.Contains(f) AndAlso f.Visible)
                                    If modal Is Nothing Then Return
+                                   timer.Stop()
                                    seen.Add(modal)
                                    shown.Add(modal.Text & "|" & CStr(Field(modal, "msgbox_text")))
                                    If shown.Count <= steps.Length AndAlso steps(shown.Count - 1) IsNot Nothing Then steps(shown.Count - 1)(modal)
                                    If modal.Visible AndAlso modal.DialogResult = DialogResult.None Then modal.DialogResult = DialogResult.Cancel
+                                   timer.Start()
                                End Sub
         timer.Start()
         Try
@@ -115,6 +118,14 @@ Friend Module Editor
                    picker.treeView1.SelectedNode = Find(picker.treeView1.Nodes, nodeText)
                    Ui.Click(picker, "button_OK_Click")
                End Sub
+    End Function
+
+    ''' <summary>
+    ''' The settings as the settings file holds them now.
+    ''' </summary>
+    Friend Function Saved() As String
+        LicenseStore.CheckLicense()
+        Return LicenseStore._LicStatus
     End Function
 
     Friend Function Find(ByVal nodes As TreeNodeCollection, ByVal text As String) As TreeNode
