@@ -8,8 +8,10 @@ set -euo pipefail
 here=$(cd "$(dirname "$0")" && pwd)
 dir=${1:-/tmp/garmeno-dc}
 pass='Passw0rd!2026'
-if [ -f "$dir/samba.pid" ] && kill -0 "$(cat "$dir/samba.pid")" 2>/dev/null; then
-  echo "directory stand-in already running in $dir"; exit 0
+# A fresh domain each time: a running one from the same folder is stopped first.
+if [ -f "$dir/samba.pid" ]; then
+  kill "$(cat "$dir/samba.pid")" 2>/dev/null || true
+  for _ in $(seq 20); do (exec 3<>/dev/tcp/127.0.0.1/389) 2>/dev/null || break; sleep 0.5; done
 fi
 rm -rf "$dir"; mkdir -p "$dir"
 samba-tool domain provision --targetdir="$dir" --realm=CORP.TEST --domain=CORP --server-role=dc \

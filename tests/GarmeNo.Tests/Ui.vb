@@ -46,6 +46,26 @@ Friend Module Ui
         Return shown
     End Function
 
+    ''' <summary>
+    ''' Types a file's path into an open-file dialog and presses Open.
+    ''' </summary>
+    Friend Function ChooseFile(ByVal path As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
+                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Chooses a folder in a folder dialog and closes it with OK.
+    ''' </summary>
+    Friend Function ChooseFolder(ByVal path As String) As Action(Of Form)
+        Return Sub(f)
+                   CType(Field(f.Controls.OfType(Of TreeView)().First(), "parentDialog"), FolderBrowserDialog).SelectedPath = path
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
     Friend Function Field(ByVal target As Object, ByVal name As String) As Object
         Dim type As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
         While type IsNot Nothing
