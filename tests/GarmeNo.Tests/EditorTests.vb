@@ -282,4 +282,22 @@ Public Class EditorTests
         form.Close()
     End Sub
 
+    Private Shared Sub Xdotool(ByVal arguments As String)
+        Dim tool As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
+        If Not tool.WaitForExit(30000) Then tool.Kill()
+        Assert.Equal(0, tool.ExitCode)
+    End Sub
+
+    <Fact>
+    Public Sub FileExitEndsTheProgram()
+        Editor.FirstStart().Close()
+        Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GarmeNoProperties.exe") & """") With {.UseShellExecute = False})
+        Xdotool("search --sync --name ""^About "" key Return")
+        Xdotool("search --sync --name ""^Active Directory User Editor$"" mousemove --window %1 29 15 click 1")
+        Threading.Thread.Sleep(500)
+        Xdotool("key Up Return")
+        Assert.True(program.WaitForExit(20000))
+        Assert.Equal(255, program.ExitCode)
+    End Sub
+
 End Class
