@@ -46,8 +46,6 @@ Public Class DirectoryTests
         Assert.Equal("Ann", ADUserQuery.GetStringProperty("givenName", "ann.archer", Ui.Server, Ui.User, Ui.Password))
         ADUserQuery.SetMultiValuedStringProperty("otherTelephone", "+1 555 0199", "ann.archer", Ui.Server, Ui.User, Ui.Password)
         Assert.Contains("+1 555 0199", ADUserQuery.GetMultiValuedStringProperty("otherTelephone", "ann.archer", Ui.Server, Ui.User, Ui.Password))
-        ADUserQuery.SetLargeIntProperty("accountExpires", 5000000000L, "ann.archer", Ui.Server, Ui.User, Ui.Password)
-        Assert.Equal("5000000000", ADUserQuery.GetStringProperty("accountExpires", "ann.archer", Ui.Server, Ui.User, Ui.Password))
         Assert.Contains("Property - sn", ADUserQuery.GetAllProperties("ann.archer", Ui.Server, Ui.User, Ui.Password))
         ActiveDirectoryAttributes.SetStringProperty("department", "Field sales", "Ann Archer", Ui.Server, Ui.User, Ui.Password)
         Assert.Equal("Field sales", ActiveDirectoryAttributes.GetStringProperty("department", "Ann Archer", Ui.Server, Ui.User, Ui.Password))

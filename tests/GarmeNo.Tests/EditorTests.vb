@@ -141,7 +141,7 @@ Public Class EditorTests
         form.treeView2.SelectedNode = form.treeView2.Nodes(1)
         Dim wait As Date = Date.Now.AddSeconds(10)
         While form.panel_Contacts1.listView1.Items.Count < 2 AndAlso Date.Now < wait
-            Application.DoEvents()
+            Threading.Thread.Sleep(100)
         End While
         Assert.Equal({"Bob Baker", "Cleo Carter"}, Items(form.panel_Contacts1.listView1))
         form.Close()

@@ -106,6 +106,10 @@ Friend Module Editor
     ''' </summary>
     Friend Shown As List(Of String)
 
+    ''' <summary>
+    ''' Creates the main window as Program.Main does and shows it. Shown starts the update check in
+    ''' the background, which the tests' settings point at no version service.
+    ''' </summary>
     Friend Function Start(ByVal ParamArray steps As Action(Of Form)()) As MainForm
         Dim form As MainForm = Nothing
         Shown = Ui.Answer(Sub() form = New MainForm(), steps)
