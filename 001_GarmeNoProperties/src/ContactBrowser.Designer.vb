@@ -244,7 +244,6 @@ Partial Class ContactBrowser
         Me.CtmDelete.Name = Global.GarmeNo.Properties.My.Resources.UIDescription.String104
         Me.CtmDelete.Size = New System.Drawing.Size(108, 22)
         Me.CtmDelete.Text = Global.GarmeNo.Properties.My.Resources.UIDescription.String105
-        Me.CtmDelete.Visible = False
         AddHandler Me.CtmDelete.Click, New System.EventHandler(AddressOf Me.CtmDelete_Click)
         '
         'ToolStripSeparator2

@@ -208,7 +208,6 @@ Partial Class MainForm
         Me.menu3_Properties.Name = "menu3_Properties"
         Me.menu3_Properties.Size = New System.Drawing.Size(128, 22)
         Me.menu3_Properties.Text = "Properties"
-        Me.menu3_Properties.Visible = False
         AddHandler Me.menu3_Properties.Click, AddressOf Me.menu3_Properties_Click
         '
         'menuStrip1

@@ -106,6 +106,7 @@ Public Class EditorTests
         Dim form As MainForm = Editor.FirstStart()
         Editor.AddEntry(form, "Sales people", "Sales")
         Dim server As String = Nothing
+        Assert.True(CType(Ui.Field(form, "menu3_Properties"), ToolStripMenuItem).Available)
         Ui.Answer(
             Sub() Ui.Click(form, "menu3_Properties_Click"),
             Sub(f)
@@ -184,6 +185,7 @@ Public Class EditorTests
         Editor.AddEntry(form, "Sales people", "Sales")
         form.treeView1.SelectedNode = form.treeView1.Nodes(0)
         form.panel_Contacts1.listView1.Items(0).Selected = True
+        Assert.True(CType(Ui.Field(form.panel_Contacts1, "CtmDelete"), ToolStripMenuItem).Available)
         Dim shown As List(Of String) = Ui.Answer(Sub() Ui.Click(form.panel_Contacts1, "CtmDelete_Click"), Sub(f) f.DialogResult = DialogResult.No)
         Assert.Contains("remove the account Ann Archer from the domain", shown(0))
         Assert.Equal({"Ann Archer"}, Items(form.panel_Contacts1.listView1))
