@@ -17,6 +17,14 @@ Public Class EditorTests
         Return list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray()
     End Function
 
+    ''' <summary>
+    ''' The left tree holds just this domain entry, pointing at this path.
+    ''' </summary>
+    Private Shared Sub AssertOnlyEntry(ByVal form As MainForm, ByVal name As String, ByVal path As String)
+        Assert.Equal({name}, Names(form.treeView1.Nodes))
+        Assert.Equal(path, form.treeView1.Nodes(0).ToolTipText)
+    End Sub
+
     <Fact>
     Public Sub FirstStartLogsInAndSavesTheSettings()
         Dim form As MainForm = Editor.FirstStart()
@@ -71,8 +79,7 @@ Public Class EditorTests
                 Assert.Equal({"Empty name", "No selection", "Users container"}, messages.Select(Function(m) m.Split("|"c)(0)).ToArray())
                 Editor.Pick("Sales people", "Sales")(picker)
             End Sub)
-        Assert.Equal({"Sales people"}, Names(form.treeView1.Nodes))
-        Assert.Equal(SalesPath, form.treeView1.Nodes(0).ToolTipText)
+        AssertOnlyEntry(form, "Sales people", SalesPath)
         Assert.Contains("Sales people{}" & SalesPath, Editor.Saved())
         form.Close()
     End Sub
@@ -89,8 +96,7 @@ Public Class EditorTests
                 Editor.Pick("Staff people", "Staff")(f)
             End Sub)
         Assert.Equal("Edit domain|", shown(0))
-        Assert.Equal({"Staff people"}, Names(form.treeView1.Nodes))
-        Assert.Equal(StaffPath, form.treeView1.Nodes(0).ToolTipText)
+        AssertOnlyEntry(form, "Staff people", StaffPath)
         form.treeView1.SelectedNode = form.treeView1.Nodes(0)
         Ui.Answer(Sub() Ui.Click(form, "menu3_DeleteDomain_Click"), Sub(f) f.DialogResult = DialogResult.No)
         Assert.Equal(1, form.treeView1.Nodes.Count)
@@ -124,8 +130,7 @@ Public Class EditorTests
                 Ui.Answer(Sub() Ui.Click(domains, "DEL_Click"), Sub(p) p.DialogResult = DialogResult.Yes)
             End Sub)
         Assert.Equal(Ui.Server, server)
-        Assert.Equal({"Sales team"}, Names(form.treeView1.Nodes))
-        Assert.Equal(SalesPath, form.treeView1.Nodes(0).ToolTipText)
+        AssertOnlyEntry(form, "Sales team", SalesPath)
         Assert.Contains("Sales team{}" & SalesPath, Editor.Saved())
         form.Close()
     End Sub
