@@ -632,7 +632,7 @@ Class ActiveDirectoryAttributes
                 ' The arithmetic shift keeps the sign in the high half, so Value -1 gives HighPart
                 ' -1.
                 largeInt.HighPart = CInt(Value >> 32)
-                largeInt.LowPart = CInt(Value And &HFFFFFFFFL)
+                largeInt.LowPart = CInt(((Value And &HFFFFFFFFL) Xor &H80000000L) - &H80000000L)
                 ' Assigning Value replaces whatever the attribute held before.
                 deResult.Properties(PropertyName).Value = largeInt
                 deResult.CommitChanges()

@@ -184,8 +184,8 @@ Friend Class DirectoryHelper
             Dim ftimel As Long
             For Each ovalue As Object In de.Properties([property])
                 adsLargeInteger = TryCast(ovalue, ActiveDs.LargeInteger)
-                ' HighPart 1 and LowPart 5 give 4294967301.
-                ftimel = ((CLng(adsLargeInteger.HighPart) << 32) + CLng(adsLargeInteger.LowPart))
+                ' HighPart 1 and LowPart 5 give 4294967301; the mask reads LowPart -1 as 4294967295.
+                ftimel = ((CLng(adsLargeInteger.HighPart) << 32) + (adsLargeInteger.LowPart And &HFFFFFFFFL))
                 Try
 
                     ' Values outside the range FromFileTime accepts throw and show as a blank.

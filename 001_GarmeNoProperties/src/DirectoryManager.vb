@@ -191,7 +191,7 @@ Public Class DirectoryManager
         user.PostalCode = GetProperty(de, TextDecoder.UserGetPostalCode)
         user.State = GetProperty(de, TextDecoder.UserGetState)
         user.DisplayName = GetProperty(de, TextDecoder.UserGetDisplayName)
-        user.Company = GetProperty(de, "l")
+        user.Company = GetProperty(de, TextDecoder.CompanyReadKey)
         user.City = GetProperty(de, TextDecoder.UserGetCity)
         user.Surname = GetProperty(de, TextDecoder.UserGetSurname)
         user.GivenName = GetProperty(de, TextDecoder.UserGetGivenName)
@@ -222,7 +222,7 @@ Public Class DirectoryManager
         Me.SetProperty(userDE, TextDecoder.UserSetPostalCode, user.PostalCode)
         Me.SetProperty(userDE, TextDecoder.UserSetState, user.State)
         Me.SetProperty(userDE, TextDecoder.UserSetDisplayName, user.DisplayName)
-        Me.SetProperty(userDE, "l", user.Company)
+        Me.SetProperty(userDE, TextDecoder.CompanyWriteKey, user.Company)
         Me.SetProperty(userDE, TextDecoder.UserSetCity, user.City)
         Me.SetProperty(userDE, TextDecoder.UserSetSurname, user.Surname)
         Me.SetProperty(userDE, TextDecoder.UserSetGivenName, user.GivenName)
@@ -332,6 +332,14 @@ Public Class DirectoryManager
         Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
+        adSearcher.Filter = "(OU=" + EscapeFilterValue(containerName) + ")"
+        adSearcher.SearchScope = SearchScope.Subtree
+        Dim adOU As SearchResult = adSearcher.FindOne()
+        If adOU Is Nothing Then
+            rootEntry.Close()
+            Return groupList
+        End If
+        adSearcher.SearchRoot = adOU.GetDirectoryEntry()
         adSearcher.Filter = "(objectClass=group)"
         adSearcher.SearchScope = SearchScope.Subtree
         Dim resultColl As SearchResultCollection = adSearcher.FindAll()

@@ -27,6 +27,7 @@ Public Class DirectoryTests
     Public Sub DirectoryManagerListsGetsAndUpdatesGroupsWithTheirMembers()
         Dim manager As New DirectoryManager(Root, Ui.User, Ui.Password)
         Assert.Contains("Staff Team", manager.ListADGroup().Select(Function(g) g.GroupName))
+        Assert.Equal("Sales Team", manager.ListADGroup("Sales").Single().GroupName)
         Assert.Equal("Everyone in sales", manager.GetADGroup("Sales Team").Description)
         Assert.Null(manager.GetADGroup("No Such Team"))
         Dim group As New DirectoryGroup("Staff Team")
@@ -36,6 +37,7 @@ Public Class DirectoryTests
         Dim members As List(Of DirectoryUser) = manager.ListADGroupUser("Staff Team")
         Assert.Equal("Bob Baker", members.Single().UserName)
         Assert.Equal("bob.baker", members.Single().LogonName)
+        Assert.Equal("Corp Test", manager.ListADGroupUser("Sales Team").Single(Function(u) u.UserName = "Ann Archer").Company)
         Assert.Equal({"Ann Archer", "Bob Baker"}, manager.ListADGroupUserForLicense("Sales Team").Select(Function(c) c.ContactName).OrderBy(Function(n) n).ToArray())
         Assert.Equal("Front desk workstation", manager.ListADComputer().Single(Function(c) c.ComputerName = "WS01").Description)
         Assert.Equal("WS01", manager.ListADGroupComputer("Sales Team").Single().ComputerName)
@@ -71,6 +73,8 @@ Public Class DirectoryTests
         Dim group As New DirectoryServices.DirectoryEntry("LDAP://127.0.0.1/CN=Sales Team,OU=Sales,DC=corp,DC=test", Ui.User, Ui.Password)
         Assert.Equal({"Ann Archer", "Bob Baker", "WS01"}, DirectoryHelper.GetPropertyValues(group, "member", True).Split({"; "}, StringSplitOptions.None).OrderBy(Function(n) n).ToArray())
         Assert.Equal("", DirectoryHelper.GetPropertyValues(group, "info", False))
+        group.Properties("accountExpires").Value = New ActiveDs.LargeInteger With {.HighPart = 31520448, .LowPart = &HA005C000}
+        Assert.Equal(New Date(2030, 1, 1, 0, 0, 0, DateTimeKind.Utc).ToLocalTime().ToString(), DirectoryHelper.GetFileTimePropertyValues(group, "accountExpires"))
     End Sub
 
     <Fact>
