@@ -299,7 +299,9 @@ Public Class EditorTests
     Public Sub FileExitEndsTheProgram()
         Editor.FirstStart().Close()
         Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GarmeNoProperties.exe") & """") With {.UseShellExecute = False})
-        Xdotool("search --sync --name ""^About "" key Return")
+        ' Return goes to the focused window: sent to the About window itself, its release can find it closed.
+        Xdotool("search --sync --onlyvisible --name ""^About "" windowfocus --sync")
+        Xdotool("key Return")
         Xdotool("search --sync --name ""^Active Directory User Editor$"" mousemove --window %1 29 15 click 1")
         Threading.Thread.Sleep(500)
         Xdotool("key Up Return")
