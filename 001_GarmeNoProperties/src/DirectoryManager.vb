@@ -333,7 +333,6 @@ Public Class DirectoryManager
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(OU=" + EscapeFilterValue(containerName) + ")"
-        adSearcher.SearchScope = SearchScope.Subtree
         Dim adOU As SearchResult = adSearcher.FindOne()
         If adOU Is Nothing Then
             rootEntry.Close()
