@@ -52,8 +52,11 @@ Class ActiveDirectoryAttributes
     'pass domain information if not located in the same domain as
     'the user that is running this method
     Public Overloads Shared Function GetStringProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
+        Dim deResult As DirectoryEntry = Nothing
         Try
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -61,27 +64,32 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             ' The name is escaped so that characters such as * or parentheses in a CN match
             ' literally and cannot widen the filter.
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             ' Only the first match is used. If no user has this CN, indexing the empty collection
             ' throws, and the exception is wrapped below. There is no empty result for that case.
             Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            deResult = results.GetDirectoryEntry
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
                 ' This returns only the first value, so a multi-valued attribute loses every value
                 ' after the first here.
-                Return results.Properties(PropertyName)(0).ToString()
+                Return deResult.Properties(PropertyName)(0).ToString()
             Else
                 Return String.Empty
             End If
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[GetStringProperty].[" + ex.Message + "]", ex)
+        Finally
+            If deResult IsNot Nothing Then deResult.Dispose()
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Function
 
@@ -123,9 +131,10 @@ Class ActiveDirectoryAttributes
     'default domain to current domain
     'with current login user
     Public Overloads Shared Function GetAllProperties(ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
         Try
-
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -133,12 +142,12 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             ' No scope is set here. DirectorySearcher defaults to Subtree, so this searches the
             ' same as the other methods.
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
             Dim props As ResultPropertyCollection = results.Properties
 
@@ -158,6 +167,10 @@ Class ActiveDirectoryAttributes
 
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[GetAllProperties].[" + ex.Message + "]", ex)
+        Finally
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
 
     End Function
@@ -197,8 +210,11 @@ Class ActiveDirectoryAttributes
     Public Overloads Shared Function GetByteProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As Byte()
         ' Reads a binary attribute through the DirectoryEntry and not the search result. The
         ' existence check and the value therefore come from the same property collection.
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
+        Dim deResult As DirectoryEntry = Nothing
         Try
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -206,13 +222,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            deResult = results.GetDirectoryEntry
 
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
@@ -228,6 +244,11 @@ Class ActiveDirectoryAttributes
             End If
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[GetByteProperty].[" + ex.Message + "]", ex)
+        Finally
+            If deResult IsNot Nothing Then deResult.Dispose()
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Function
 
@@ -269,8 +290,10 @@ Class ActiveDirectoryAttributes
     Public Overloads Shared Function GetMultiValuedStringProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
         ' Existence and values both come from the search result here, so no DirectoryEntry is
         ' opened for the read.
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
         Try
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -278,11 +301,11 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
 
             Dim ResultStr As String = ""
@@ -299,6 +322,10 @@ Class ActiveDirectoryAttributes
             End If
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[GetMultiValuedStringProperty].[" + ex.Message + "]", ex)
+        Finally
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
 
     End Function
@@ -337,8 +364,11 @@ Class ActiveDirectoryAttributes
     'for any property that returns an ADSTYPE_LARGE_INTEGER
     'example: pwdLastSet
     Public Overloads Shared Function GetLargeIntProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As Long
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
+        Dim deResult As DirectoryEntry = Nothing
         Try
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -346,13 +376,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            deResult = results.GetDirectoryEntry
 
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
@@ -372,6 +402,11 @@ Class ActiveDirectoryAttributes
             End If
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[GetLargeIntProperty].[" + ex.Message + "]", ex)
+        Finally
+            If deResult IsNot Nothing Then deResult.Dispose()
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Function
 
@@ -412,8 +447,11 @@ Class ActiveDirectoryAttributes
     Public Shared Overloads Sub SetStringProperty(ByVal PropertyName As String, ByVal Value As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
         ' The credentials need write rights on the user object. Without DomainUser, the write runs
         ' as the process account.
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
+        Dim deResult As DirectoryEntry = Nothing
         Try
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'with DomainUser info passed modify to shared directory entry of known Domain User
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -421,13 +459,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            deResult = results.GetDirectoryEntry
 
             Try
                 'check if the property exists
@@ -447,6 +485,11 @@ Class ActiveDirectoryAttributes
             End Try
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[SetStringProperty].[" + ex.Message + "]", ex)
+        Finally
+            If deResult IsNot Nothing Then deResult.Dispose()
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Sub
 
@@ -482,8 +525,11 @@ Class ActiveDirectoryAttributes
     'sets a AD user property value
     Public Shared Overloads Sub SetByteProperty(ByVal PropertyName As String, ByVal Value As Byte(), ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
         ' Writes the whole array as one binary value of the attribute.
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
+        Dim deResult As DirectoryEntry = Nothing
         Try
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'with DomainUser info passed modify to shared directory entry of known Domain User
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -491,13 +537,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            deResult = results.GetDirectoryEntry
 
             Try
                 ' Clearing first makes the array the only value, replacing every earlier value.
@@ -509,6 +555,11 @@ Class ActiveDirectoryAttributes
             End Try
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[SetByteProperty].[" + ex.Message + "]", ex)
+        Finally
+            If deResult IsNot Nothing Then deResult.Dispose()
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Sub
 
@@ -544,8 +595,11 @@ Class ActiveDirectoryAttributes
     Public Shared Overloads Sub SetMultiValuedStringProperty(ByVal PropertyName As String, ByVal Value As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
         ' Value is a pipe-delimited list, in the same format that GetMultiValuedStringProperty
         ' returns.
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
+        Dim deResult As DirectoryEntry = Nothing
         Try
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'with DomainUser info passed modify to shared directory entry of known Domain User
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -553,19 +607,19 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            deResult = results.GetDirectoryEntry
 
             Try
-                ' Each pipe-separated piece becomes one value. For example, "a|b" gives two
-                ' values. Split always returns at least one element, so "" gives a single empty
-                ' value. A Value of Nothing throws here and is wrapped.
-                Dim ResultArr As String() = Value.Split("|"c)
+                ' Each non-empty pipe-separated piece becomes one value. For example, "a|b|", as
+                ' the getter returns it, gives two values, and "" gives none. A Value of Nothing
+                ' throws here and is wrapped.
+                Dim ResultArr As String() = Value.Split(New Char() {"|"c}, StringSplitOptions.RemoveEmptyEntries)
                 ' Clear then AddRange makes the split list the whole new value set.
                 deResult.Properties(PropertyName).Clear()
                 deResult.Properties(PropertyName).AddRange(ResultArr)
@@ -575,6 +629,11 @@ Class ActiveDirectoryAttributes
             End Try
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[SetMultiValuedStringProperty].[" + ex.Message + "]", ex)
+        Finally
+            If deResult IsNot Nothing Then deResult.Dispose()
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Sub
 
@@ -608,8 +667,11 @@ Class ActiveDirectoryAttributes
     'example: pwdLastSet
     Public Shared Overloads Sub SetLargeIntProperty(ByVal PropertyName As String, ByVal Value As Long, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
         ' Writes a Long as an ADSI large integer, the reverse of GetLargeIntProperty.
+        Dim mDomainEntry As DirectoryEntry = Nothing
+        Dim mDirSearcher As DirectorySearcher = Nothing
+        Dim mResults As SearchResultCollection = Nothing
+        Dim deResult As DirectoryEntry = Nothing
         Try
-            Dim mDomainEntry As DirectoryEntry = Nothing
             'with DomainUser info passed modify to shared directory entry of known Domain User
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -617,13 +679,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
+            mDirSearcher = New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
-            Dim mResults As SearchResultCollection = mDirSearcher.FindAll()
+            mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            deResult = results.GetDirectoryEntry
 
             Try
                 ' A fresh COM large-integer object carries the two 32-bit halves, because the
@@ -641,6 +703,11 @@ Class ActiveDirectoryAttributes
             End Try
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[SetLargeIntProperty].[" + ex.Message + "]", ex)
+        Finally
+            If deResult IsNot Nothing Then deResult.Dispose()
+            If mResults IsNot Nothing Then mResults.Dispose()
+            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
+            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Sub
 
@@ -672,7 +739,7 @@ Class ActiveDirectoryAttributes
 #End Region
 
     'escapes a value for use inside an LDAP search filter (RFC 4515)
-    Private Shared Function EscapeLdapFilterValue(ByVal value As String) As String
+    Friend Shared Function EscapeLdapFilterValue(ByVal value As String) As String
         ' Nothing passes through unchanged, and the string concatenation that builds the filter
         ' treats it as empty.
         If value Is Nothing Then Return value

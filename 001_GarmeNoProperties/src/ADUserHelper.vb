@@ -159,12 +159,14 @@ Class ContactDirectory
                 contacts.Add(CreateADContact(result.GetDirectoryEntry()))
             Next
         End If
+        searchResults.Dispose()
         rootEntry.Close()
         Return contacts
     End Function
 
     Public Function GetGroupMembers(ByVal groupName As String) As List(Of Contact)
         Dim groupEntry As DirectoryEntry = FindContactByGroupName(groupName)
+        If groupEntry Is Nothing Then Return New List(Of Contact)()
         Dim groupDistinguishedName As String = groupEntry.Properties("distinguishedName")(0).ToString()
         Dim contacts As List(Of Contact) = New List(Of Contact)()
         Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
@@ -179,6 +181,7 @@ Class ContactDirectory
                 contacts.Add(CreateADContact(result.GetDirectoryEntry()))
             Next
         End If
+        searchResults.Dispose()
 
         rootEntry.Close()
 
@@ -187,6 +190,7 @@ Class ContactDirectory
 
     Public Sub DeleteContact(ByVal contactName As String)
         Dim contactEntry As DirectoryEntry = FindContactByContactName(contactName)
+        If contactEntry Is Nothing Then Return
         If contactEntry.Parent IsNot Nothing Then
             Dim containerEntry As DirectoryEntry = contactEntry.Parent
             containerEntry.Invoke("Delete", New Object(1) {"contact", "cn=" + contactName})
@@ -258,6 +262,7 @@ Class ContactDirectory
 
         ' find contact by name
         Dim adContactEntry As DirectoryEntry = FindContactByContactName(contactName)
+        If adGroupEntry Is Nothing OrElse adContactEntry Is Nothing Then Return
 
         adGroupEntry.Invoke("Add", New Object(0) {adContactEntry.Path.ToString()})
         adGroupEntry.Close()
@@ -269,6 +274,7 @@ Class ContactDirectory
 
         ' find contact by name
         Dim adContactEntry As DirectoryEntry = FindContactByContactName(contactName)
+        If adGroupEntry Is Nothing OrElse adContactEntry Is Nothing Then Return
 
         adGroupEntry.Invoke("Remove", New Object(0) {adContactEntry.Path.ToString()})
         adGroupEntry.Close()

@@ -21,9 +21,11 @@ Friend Class ADUserQuery
     ''' Property getter (single value string) for the given user and domain
     ''' </summary>
     Public Overloads Shared Function GetStringProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
+        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             ' An empty DomainUser binds with the credentials of the running process, and
             ' DomainPassword is then ignored. Supplied credentials always use secure
             ' authentication.
@@ -33,23 +35,23 @@ Friend Class ADUserQuery
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             ' Subtree scope lets the account be found in any container below the domain root.
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             ' Only the first matching account is used. When no account matches, indexing the empty
             ' collection throws, and the caller receives the wrapped exception rather than an
             ' empty value.
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
+            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
 
-            ' The presence check is made on the directory entry, but the value is read from the
-            ' search result. Only the first value is returned.
+            ' The presence check and the value both come from the directory entry. Only the first
+            ' value is returned.
             If objTmpDirectoryEntry.Properties.Contains(PropertyName) Then
-                Return objSearchResult.Properties.Item(PropertyName)(0).ToString
+                Return objTmpDirectoryEntry.Properties.Item(PropertyName)(0).ToString
             Else
                 ' An absent attribute gives an empty string, the same as a stored empty string.
                 Return String.Empty
@@ -57,6 +59,11 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[GetStringProperty]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -96,21 +103,22 @@ Friend Class ADUserQuery
     ''' its values, one per indented line.
     ''' </summary>
     Public Overloads Shared Function GetAllProperties(ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             ' No scope is set here. DirectorySearcher defaults to Subtree, so the search matches
             ' the other methods.
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
             Dim props As ResultPropertyCollection = objSearchResult.Properties
@@ -132,6 +140,10 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[GetAllProperties]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -159,23 +171,25 @@ Friend Class ADUserQuery
     ''' Property getter (byte()) for the given user and domain
     ''' </summary>
     Public Overloads Shared Function GetByteProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As Byte()
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
+        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
+            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
 
             If objTmpDirectoryEntry.Properties.Contains(PropertyName) Then
                 ' A non-binary attribute fails the DirectCast and surfaces as the wrapped
@@ -189,6 +203,11 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[GetByteProperty]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -220,20 +239,21 @@ Friend Class ADUserQuery
     ''' Property getter (multiple values string) for the given user and domain, values are delimited by "|"character
     ''' </summary>
     Public Overloads Shared Function GetMultiValuedStringProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
             Dim s As String = ""
@@ -251,6 +271,10 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[GetMultiValuedStringProperty]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -283,23 +307,25 @@ Friend Class ADUserQuery
     ''' Property getter (long) for the given user and domain
     ''' </summary>
     Public Overloads Shared Function GetLargeIntProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As Long
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
+        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
+            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
 
             If objTmpDirectoryEntry.Properties.Contains(PropertyName) Then
 
@@ -326,6 +352,11 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[GetLargeIntProperty]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -357,23 +388,25 @@ Friend Class ADUserQuery
     ''' Property setter (single value string) for the given user and domain
     ''' </summary>
     Public Overloads Shared Sub SetStringProperty(ByVal PropertyName As String, ByVal Value As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
+        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
+            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
                 ' Only the first value is overwritten. Any further values of a multi-valued
@@ -396,6 +429,11 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[SetStringProperty]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Sub
 
@@ -428,23 +466,25 @@ Friend Class ADUserQuery
     ''' Property setter (byte()) for the given user and domain
     ''' </summary>
     Public Overloads Shared Sub SetByteProperty(ByVal PropertyName As String, ByVal Value As Byte(), ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
+        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
+            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
                 ' Clear and Add leave exactly one value, the given byte array, whatever the
@@ -459,6 +499,11 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[SetByteProperty]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Sub
 
@@ -491,30 +536,32 @@ Friend Class ADUserQuery
     ''' Property setter (multiple values strings) for the given user and domain. "|" is the delimiter character
     ''' </summary>
     Public Overloads Shared Sub SetMultiValuedStringProperty(ByVal PropertyName As String, ByVal Value As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
+        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
+            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
 
-                ' Each "|"-separated piece becomes one value, including empty pieces. For example,
-                ' "a|b|" splits into "a", "b" and "". A Nothing Value throws here, before any
-                ' change is made.
-                Dim parts As String() = Value.Split("|"c)
+                ' Each non-empty "|"-separated piece becomes one value. For example, "a|b|", as the
+                ' getter returns it, splits into "a" and "b". A Nothing Value throws here, before
+                ' any change is made.
+                Dim parts As String() = Value.Split(New Char() {"|"c}, StringSplitOptions.RemoveEmptyEntries)
 
                 ' Clear followed by AddRange replaces every existing value. Nothing reaches the
                 ' directory until CommitChanges.
@@ -529,6 +576,11 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[SetMultiValuedStringProperty]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Sub
 
@@ -562,23 +614,25 @@ Friend Class ADUserQuery
     ''' Property setter (long) for the given user and domain
     ''' </summary>
     Public Overloads Shared Sub SetLargeIntProperty(ByVal PropertyName As String, ByVal Value As Long, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
+        Dim objDirectoryEntry As DirectoryEntry = Nothing
+        Dim objDirectorySearcher As DirectorySearcher = Nothing
+        Dim objSearchResults As SearchResultCollection = Nothing
+        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
-            Dim objDirectoryEntry As DirectoryEntry = Nothing
-
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
-            Dim objSearchResults As SearchResultCollection = objDirectorySearcher.FindAll
+            objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
+            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
                 Dim lrgeInt As ActiveDs.IADsLargeInteger
@@ -601,6 +655,11 @@ Friend Class ADUserQuery
 
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[SetLargeIntProperty]." & "[" & ex.Message & "]", ex)
+        Finally
+            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
+            If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
+            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
+            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Sub
 

@@ -53,8 +53,11 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As String
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
+        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             ' With no user name the entry binds as the current process identity and the password
             ' is ignored. Secure authentication is requested only for explicit credentials.
             If DomainUser <> "" Then
@@ -63,23 +66,22 @@ Public Class ActiveDirectoryHelper
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            ' ComputerName is placed into the filter exactly as given and is matched against the
-            ' Name attribute.
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            ' ComputerName is escaped, so it is matched literally against the Name attribute.
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             ' Subtree scope searches down from the domain root, so the account is found in any
             ' container.
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
             ' If no account matches, indexing item 0 throws and the Catch below wraps the failure.
             ' If several match, only the first is used.
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            ComputerEntry = searchResult.GetDirectoryEntry()
             If ComputerEntry.Properties.Contains(PropertyName) Then
                 ' Only value 0 is returned; further values of a multi-valued attribute are
                 ' dropped.
-                Return searchResult.Properties(PropertyName)(0).ToString
+                Return ComputerEntry.Properties(PropertyName)(0).ToString
             Else
                 Return String.Empty
             End If
@@ -87,6 +89,11 @@ Public Class ActiveDirectoryHelper
             ' The method tag goes in brackets around the message, and the original exception is
             ' kept as the inner exception.
             Throw New Exception("[ADQueryComputer].[GetStringProperty].[" + ex.Message + "]", ex)
+        Finally
+            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Function
@@ -128,18 +135,20 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As String
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
 
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             ' With no match this throws and is wrapped below; with several matches only the first
             ' is listed.
             Dim searchResult As SearchResult = searchResultCollection(0)
@@ -162,6 +171,10 @@ Public Class ActiveDirectoryHelper
             Return propval
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[GetAllProperties].[" + ex.Message + "]", ex)
+        Finally
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
     End Function
 
@@ -194,21 +207,24 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As Byte()
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
+        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            ComputerEntry = searchResult.GetDirectoryEntry()
             If ComputerEntry.Properties.Contains(PropertyName) Then
                 ' The cast expects the attribute to hold a single byte array value.
                 Dim propval As Byte() = CType(ComputerEntry.Properties(PropertyName).Value, Byte())
@@ -218,6 +234,11 @@ Public Class ActiveDirectoryHelper
             End If
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[GetByteProperty].[" + ex.Message + "]", ex)
+        Finally
+            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Function
@@ -252,19 +273,21 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As String
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
             Dim propval As String = ""
 
@@ -278,6 +301,10 @@ Public Class ActiveDirectoryHelper
             End If
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[GetMultiValuedStringProperty].[" + ex.Message + "]", ex)
+        Finally
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Function
@@ -311,21 +338,24 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As Long
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
+        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            ComputerEntry = searchResult.GetDirectoryEntry()
             If ComputerEntry.Properties.Contains(PropertyName) Then
                 Dim propval As Long = 0
                 ' The bound entry exposes such attributes as a COM large-integer object with two
@@ -342,6 +372,11 @@ Public Class ActiveDirectoryHelper
             End If
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[GetLargeIntProperty].[" + ex.Message + "]", ex)
+        Finally
+            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Function
@@ -376,21 +411,24 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String)
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
+        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            ComputerEntry = searchResult.GetDirectoryEntry()
             Try
                 ' When values exist, only value 0 is replaced and any further values stay.
                 ' Otherwise the value is added as the first.
@@ -410,6 +448,11 @@ Public Class ActiveDirectoryHelper
             End Try
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[SetStringProperty].[" + ex.Message + "]", ex)
+        Finally
+            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Sub
@@ -451,21 +494,24 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String)
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
+        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            ComputerEntry = searchResult.GetDirectoryEntry()
             Try
                 ' Clearing first makes the write replace existing values instead of appending to
                 ' them.
@@ -477,6 +523,11 @@ Public Class ActiveDirectoryHelper
             End Try
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[SetByteProperty].[" + ex.Message + "]", ex)
+        Finally
+            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Sub
@@ -516,26 +567,28 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String)
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
+        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            ComputerEntry = searchResult.GetDirectoryEntry()
             Try
-                ' Split keeps empty pieces. "a|b|", as the getter returns it, gives "a", "b" and
-                ' "", and an empty Value gives one empty string. A single value cannot contain
-                ' "|".
-                Dim propval As Object() = Value.Split("|"c)
+                ' Split drops empty pieces. "a|b|", as the getter returns it, gives "a" and "b",
+                ' and an empty Value gives none. A single value cannot contain "|".
+                Dim propval As Object() = Value.Split(New Char() {"|"c}, StringSplitOptions.RemoveEmptyEntries)
                 ComputerEntry.Properties(PropertyName).Clear()
                 ComputerEntry.Properties(PropertyName).AddRange(propval)
                 ComputerEntry.CommitChanges()
@@ -544,6 +597,11 @@ Public Class ActiveDirectoryHelper
             End Try
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[SetMultiValuedStringProperty].[" + ex.Message + "]", ex)
+        Finally
+            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Sub
@@ -584,21 +642,24 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String)
 
+        Dim domainDirEntry As DirectoryEntry = Nothing
+        Dim dirSearcher As DirectorySearcher = Nothing
+        Dim searchResultCollection As SearchResultCollection = Nothing
+        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
-            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
-            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ComputerName + "))"
+            dirSearcher = New DirectorySearcher(domainDirEntry)
+            dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
-            Dim searchResultCollection As SearchResultCollection = dirSearcher.FindAll()
+            searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            ComputerEntry = searchResult.GetDirectoryEntry()
             Try
                 Dim largeInt As ActiveDs.LargeInteger = New ActiveDs.LargeInteger
                 ' The shift is arithmetic, so the high half always fits an Int32 and keeps the
@@ -618,6 +679,11 @@ Public Class ActiveDirectoryHelper
             End Try
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[SetLargeIntProperty].[" + ex.Message + "]", ex)
+        Finally
+            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
+            If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
+            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
+            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Sub

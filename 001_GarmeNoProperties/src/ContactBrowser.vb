@@ -197,15 +197,18 @@ Public Class ContactBrowser
                     SaveChanges("l", cUser.txtCity.Text.ToString)
                     SaveChanges(UserAttributes.State, cUser.txtState.Text.ToString)
                     SaveChanges(UserAttributes.Postal_Code, cUser.txtPostal.Text.ToString)
-                    ' Assumes the code is exactly the last two characters after a comma. For
-                    ' "France,FR" (length 9), Country gets Substring(0, 6) = "France" and c gets
-                    ' Substring(7, 2) = "FR". When both parts are empty the text is just "," and
-                    ' nothing is saved.
-                    If cUser.cmbCountry.Text.Length > 3 Then
+                    ' A two-letter code after a comma is split off. For "France,FR" (length 9),
+                    ' Country gets Substring(0, 6) = "France" and c gets Substring(7, 2) = "FR".
+                    ' A name without a comma, as chosen from the list, is saved as Country alone;
+                    ' any other text with a comma, such as "France," or ",", saves nothing.
+                    If cUser.cmbCountry.Text.Length > 3 AndAlso _
+                        cUser.cmbCountry.Text.Chars(cUser.cmbCountry.Text.Length - 3) = ","c Then
                         SaveChanges(UserAttributes.Country, cUser.cmbCountry.Text.ToString.Substring(0, _
                                     cUser.cmbCountry.Text.Length - 3))
                         SaveChanges("c", cUser.cmbCountry.Text.ToString.Substring( _
                                             cUser.cmbCountry.Text.Length - 2, 2))
+                    ElseIf cUser.cmbCountry.Text.IndexOf(","c) < 0 Then
+                        SaveChanges(UserAttributes.Country, cUser.cmbCountry.Text.ToString)
                     End If
                     SaveChanges(UserAttributes.Home_Phone, cUser.txtHomePhone.Text.ToString)
                     SaveChanges(UserAttributes.Pager, cUser.txtPager.Text.ToString)
@@ -234,28 +237,33 @@ Public Class ContactBrowser
                     SaveChanges(UserAttributes.Notes, cUser.txtNotes.Text.ToString)
 
                     System.Windows.Forms.Cursor.Current = Cursors.Default
-                    ' SaveChanges swallows its own errors, so "done." is set even if single
-                    ' attributes failed. Only errors outside SaveChanges reach the catch below.
-                    _Status = "done."
+                    ' SaveChanges shows each attribute that failed and marks the status, so
+                    ' "done." is set only when every attribute was written.
+                    If _Status <> "error." Then _Status = "done."
                 Catch ex As Exception
                     _Status = "error."
                     MessageBox.Show(ex.ToString, String.Empty, MessageBoxButtons.OK, _
                      MessageBoxIcon.Error)
                 End Try
             End If
+            cUser.Dispose()
         End If
     End Sub
 
     ''' <summary>
     ''' Empty values are skipped, so clearing a field in the dialog leaves the stored value
-    ''' unchanged. The target account is read from the current selection at call time.
+    ''' unchanged. The target account is read from the current selection at call time. A failed
+    ''' write is shown and sets the status to "error."; the other fields are still saved.
     ''' </summary>
     Private Sub SaveChanges(ByVal userAttribute As String, ByVal userAttributeValue As String)
         If userAttributeValue.Length > 0 Then
             Try
                 ActiveDirectoryAttributes.SetStringProperty(userAttribute.ToString, userAttributeValue.ToString, _
                              Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password)
-            Catch : End Try
+            Catch ex As Exception
+                _Status = "error."
+                MessageBox.Show(ex.Message, String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
         End If
     End Sub
 

@@ -195,9 +195,8 @@ Friend Class DirectoryHelper
                     convstr = " "
                 End Try
 
-                ' Blanks a zero file time, but only when local format and offset render it as
-                ' exactly this text.
-                If convstr = "01.01.1601 2:00:00" Then
+                ' Blanks a zero file time, whatever the local format and offset.
+                If ftimel = 0 Then
                     convstr = " "
                 End If
                 s += convstr + "; "
@@ -211,11 +210,15 @@ Friend Class DirectoryHelper
         End Try
     End Function
     ''' <summary>
-    ''' "CN=Ann,OU=x" gives "Ann"; text not starting with "CN=" is returned unchanged.
+    ''' "CN=Ann,OU=x" gives "Ann", and "CN=Smith\, Ann,OU=x" gives "Smith\, Ann", as an escaped comma
+    ''' belongs to the name; text not starting with "CN=" is returned unchanged.
     ''' </summary>
     Public Shared Function ExtractCommonName(ByVal adObject As String) As String
         Dim ie As Integer = adObject.IndexOf("="c)
         Dim ic As Integer = adObject.IndexOf(","c)
+        While ic > 0 AndAlso adObject.Chars(ic - 1) = "\"c
+            ic = adObject.IndexOf(","c, ic + 1)
+        End While
         If adObject.Length < 3 OrElse adObject.Substring(0, 3) <> "CN=" Then Return adObject
         If ic >= 0 Then
             Return adObject.Substring(3, ic - 3)

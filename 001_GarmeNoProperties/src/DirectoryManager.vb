@@ -226,8 +226,8 @@ Public Class DirectoryManager
         Me.SetProperty(userDE, TextDecoder.UserSetCity, user.City)
         Me.SetProperty(userDE, TextDecoder.UserSetSurname, user.Surname)
         Me.SetProperty(userDE, TextDecoder.UserSetGivenName, user.GivenName)
-        If Not String.IsNullOrEmpty(user.GivenName) AndAlso user.GivenName.Length > 2 Then
-            Me.SetProperty(userDE, "c", user.GivenName.Substring(0, 2))
+        If Not String.IsNullOrEmpty(user.Country) AndAlso user.Country.Length > 2 Then
+            Me.SetProperty(userDE, "c", user.Country.Substring(0, 2))
         End If
         Me.SetProperty(userDE, TextDecoder.UserSetFax, user.Fax)
         Me.SetProperty(userDE, TextDecoder.UserSetMobile, user.Mobile)
@@ -265,6 +265,7 @@ Public Class DirectoryManager
     ''' </summary>
     Public Function ListADGroupUser(ByVal groupName As String) As List(Of DirectoryUser)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
+        If groupDE Is Nothing Then Return New List(Of DirectoryUser)
         Dim dsitinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
         Dim contactList As New List(Of DirectoryUser)
         Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
@@ -274,14 +275,19 @@ Public Class DirectoryManager
         adSearcher.Filter = "(&(objectClass=user)(objectCategory=person)(memberOf=" + EscapeFilterValue(dsitinguishedName) + "))"
         adSearcher.SearchScope = SearchScope.Subtree
         ' No PageSize is set, so the number of results is capped by the server's size limit.
-        Dim resultColl As SearchResultCollection = adSearcher.FindAll()
+        Dim resultColl As SearchResultCollection = Nothing
+        Try
+            resultColl = adSearcher.FindAll()
 
-        If resultColl.Count > 0 Then
-            For Each sr As SearchResult In resultColl
-                contactList.Add(Me.GetUserInfo(sr.GetDirectoryEntry()))
-            Next
-        End If
-        rootEntry.Close()
+            If resultColl.Count > 0 Then
+                For Each sr As SearchResult In resultColl
+                    contactList.Add(Me.GetUserInfo(sr.GetDirectoryEntry()))
+                Next
+            End If
+        Finally
+            If resultColl IsNot Nothing Then resultColl.Dispose()
+            rootEntry.Close()
+        End Try
         Return contactList
     End Function
 
@@ -291,6 +297,7 @@ Public Class DirectoryManager
     ''' </summary>
     Friend Function ListADGroupUserForLicense(ByVal groupName As String) As List(Of Contact)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
+        If groupDE Is Nothing Then Return New List(Of Contact)
         Dim dsitinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
         Dim contactList As New List(Of Contact)
         Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
@@ -298,14 +305,19 @@ Public Class DirectoryManager
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(&(objectClass=user)(objectCategory=person)(memberOf=" + EscapeFilterValue(dsitinguishedName) + "))"
         adSearcher.SearchScope = SearchScope.Subtree
-        Dim resultColl As SearchResultCollection = adSearcher.FindAll()
+        Dim resultColl As SearchResultCollection = Nothing
+        Try
+            resultColl = adSearcher.FindAll()
 
-        If resultColl.Count > 0 Then
-            For Each sr As SearchResult In resultColl
-                contactList.Add(Me.GetContactInfo(sr.GetDirectoryEntry()))
-            Next
-        End If
-        rootEntry.Close()
+            If resultColl.Count > 0 Then
+                For Each sr As SearchResult In resultColl
+                    contactList.Add(Me.GetContactInfo(sr.GetDirectoryEntry()))
+                Next
+            End If
+        Finally
+            If resultColl IsNot Nothing Then resultColl.Dispose()
+            rootEntry.Close()
+        End Try
         Return contactList
     End Function
 
@@ -316,14 +328,19 @@ Public Class DirectoryManager
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(objectClass=group)"
         adSearcher.SearchScope = SearchScope.Subtree
-        Dim resultColl As SearchResultCollection = adSearcher.FindAll()
+        Dim resultColl As SearchResultCollection = Nothing
+        Try
+            resultColl = adSearcher.FindAll()
 
-        If resultColl.Count > 0 Then
-            For Each sr As SearchResult In resultColl
-                groupList.Add(Me.GetGroupInfo(sr.GetDirectoryEntry()))
-            Next
-        End If
-        rootEntry.Close()
+            If resultColl.Count > 0 Then
+                For Each sr As SearchResult In resultColl
+                    groupList.Add(Me.GetGroupInfo(sr.GetDirectoryEntry()))
+                Next
+            End If
+        Finally
+            If resultColl IsNot Nothing Then resultColl.Dispose()
+            rootEntry.Close()
+        End Try
         Return groupList
     End Function
 
@@ -333,22 +350,24 @@ Public Class DirectoryManager
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(OU=" + EscapeFilterValue(containerName) + ")"
-        Dim adOU As SearchResult = adSearcher.FindOne()
-        If adOU Is Nothing Then
-            rootEntry.Close()
-            Return groupList
-        End If
-        adSearcher.SearchRoot = adOU.GetDirectoryEntry()
-        adSearcher.Filter = "(objectClass=group)"
-        adSearcher.SearchScope = SearchScope.Subtree
-        Dim resultColl As SearchResultCollection = adSearcher.FindAll()
+        Dim resultColl As SearchResultCollection = Nothing
+        Try
+            Dim adOU As SearchResult = adSearcher.FindOne()
+            If adOU Is Nothing Then Return groupList
+            adSearcher.SearchRoot = adOU.GetDirectoryEntry()
+            adSearcher.Filter = "(objectClass=group)"
+            adSearcher.SearchScope = SearchScope.Subtree
+            resultColl = adSearcher.FindAll()
 
-        If resultColl.Count > 0 Then
-            For Each sr As SearchResult In resultColl
-                groupList.Add(Me.GetGroupInfo(sr.GetDirectoryEntry()))
-            Next
-        End If
-        rootEntry.Close()
+            If resultColl.Count > 0 Then
+                For Each sr As SearchResult In resultColl
+                    groupList.Add(Me.GetGroupInfo(sr.GetDirectoryEntry()))
+                Next
+            End If
+        Finally
+            If resultColl IsNot Nothing Then resultColl.Dispose()
+            rootEntry.Close()
+        End Try
         Return groupList
     End Function
 
@@ -403,10 +422,12 @@ Public Class DirectoryManager
 
     ''' <summary>
     ''' Uses the parent container's ADSI Delete with class "group" and an RDN built from groupName.
-    ''' groupName must therefore equal the group's cn exactly.
+    ''' groupName must therefore equal the group's cn exactly. If the group is not found, nothing is
+    ''' deleted.
     ''' </summary>
     Public Sub DeleteADGroup(ByVal groupName As String)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
+        If groupDE Is Nothing Then Return
         If groupDE.Parent IsNot Nothing Then
             Dim parent As DirectoryEntry = groupDE.Parent
             parent.Invoke("Delete", New Object() {"group", "cn=" + groupName})
@@ -416,10 +437,11 @@ Public Class DirectoryManager
 
     ''' <summary>
     ''' MoveHere into the same parent changes only the RDN, so this renames the group in place. The
-    ''' object keeps its identity and its memberships.
+    ''' object keeps its identity and its memberships. If the group is not found, nothing is renamed.
     ''' </summary>
     Public Sub RenameADGroup(ByVal oldName As String, ByVal newName As String)
         Dim groupDE As DirectoryEntry = FindGroup(oldName)
+        If groupDE Is Nothing Then Return
         Dim groupParentDE As DirectoryEntry = groupDE.Parent
         groupParentDE.Invoke("MoveHere", New Object() {groupDE.Path, "CN=" + newName})
         groupDE.Close()
@@ -451,24 +473,30 @@ Public Class DirectoryManager
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(objectClass=computer)"
         adSearcher.SearchScope = SearchScope.Subtree
-        Dim resultColl As SearchResultCollection = adSearcher.FindAll()
+        Dim resultColl As SearchResultCollection = Nothing
+        Try
+            resultColl = adSearcher.FindAll()
 
-        If resultColl.Count > 0 Then
-            Dim computer As ComputerEntry
-            For Each sr As SearchResult In resultColl
-                ' GetDirectoryEntry binds a separate entry on each call, so each result is bound
-                ' twice here.
-                computer = New ComputerEntry(GetProperty(sr.GetDirectoryEntry(), "name"))
-                computer.Description = GetProperty(sr.GetDirectoryEntry(), "description")
-                computerList.Add(computer)
-            Next
-        End If
-        rootEntry.Close()
+            If resultColl.Count > 0 Then
+                Dim computer As ComputerEntry
+                For Each sr As SearchResult In resultColl
+                    ' GetDirectoryEntry binds a separate entry on each call, so each result is bound
+                    ' twice here.
+                    computer = New ComputerEntry(GetProperty(sr.GetDirectoryEntry(), "name"))
+                    computer.Description = GetProperty(sr.GetDirectoryEntry(), "description")
+                    computerList.Add(computer)
+                Next
+            End If
+        Finally
+            If resultColl IsNot Nothing Then resultColl.Dispose()
+            rootEntry.Close()
+        End Try
         Return computerList
     End Function
 
     Friend Function ListADGroupComputer(ByVal groupName As String) As List(Of ComputerEntry)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
+        If groupDE Is Nothing Then Return New List(Of ComputerEntry)
         Dim dsitinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
         Dim computerList As New List(Of ComputerEntry)
         Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
@@ -477,25 +505,32 @@ Public Class DirectoryManager
         ' Matches only computers that are direct members of the group.
         adSearcher.Filter = "(&(objectClass=computer)(memberOf=" + EscapeFilterValue(dsitinguishedName) + "))"
         adSearcher.SearchScope = SearchScope.Subtree
-        Dim resultColl As SearchResultCollection = adSearcher.FindAll()
-        If resultColl.Count > 0 Then
-            Dim computer As ComputerEntry
-            For Each sr As SearchResult In resultColl
-                computer = New ComputerEntry(GetProperty(sr.GetDirectoryEntry(), "name"))
-                computer.Description = GetProperty(sr.GetDirectoryEntry(), "description")
-                computerList.Add(computer)
-            Next
-        End If
-        rootEntry.Close()
+        Dim resultColl As SearchResultCollection = Nothing
+        Try
+            resultColl = adSearcher.FindAll()
+            If resultColl.Count > 0 Then
+                Dim computer As ComputerEntry
+                For Each sr As SearchResult In resultColl
+                    computer = New ComputerEntry(GetProperty(sr.GetDirectoryEntry(), "name"))
+                    computer.Description = GetProperty(sr.GetDirectoryEntry(), "description")
+                    computerList.Add(computer)
+                Next
+            End If
+        Finally
+            If resultColl IsNot Nothing Then resultColl.Dispose()
+            rootEntry.Close()
+        End Try
         Return computerList
     End Function
 
     ''' <summary>
     ''' ADSI group Add takes the member's ADsPath. The contact is located by cn through FindContact.
+    ''' If the group or the contact is not found, nothing is changed.
     ''' </summary>
     Public Sub CreateADGroupContact(ByVal contactName As String, ByVal groupName As String)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         Dim userDE As DirectoryEntry = FindContact(contactName)
+        If groupDE Is Nothing OrElse userDE Is Nothing Then Return
         groupDE.Invoke("Add", New Object() {userDE.Path.ToString()})
         groupDE.Close()
         userDE.Close()
@@ -507,6 +542,7 @@ Public Class DirectoryManager
     Public Sub DeleteADGroupContact(ByVal contactName As String, ByVal groupName As String)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         Dim userDE As DirectoryEntry = FindContact(contactName)
+        If groupDE Is Nothing OrElse userDE Is Nothing Then Return
         groupDE.Invoke("Remove", New Object() {userDE.Path.ToString()})
         groupDE.Close()
         userDE.Close()
@@ -518,6 +554,7 @@ Public Class DirectoryManager
     Public Sub CreateADGroupUser(ByVal userName As String, ByVal groupName As String)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         Dim userDE As DirectoryEntry = FindUser(userName)
+        If groupDE Is Nothing OrElse userDE Is Nothing Then Return
         groupDE.Invoke("Add", New Object() {userDE.Path.ToString()})
         groupDE.Close()
         userDE.Close()
@@ -526,6 +563,7 @@ Public Class DirectoryManager
     Public Sub DeleteADGroupUser(ByVal userName As String, ByVal groupName As String)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         Dim userDE As DirectoryEntry = FindUser(userName)
+        If groupDE Is Nothing OrElse userDE Is Nothing Then Return
         groupDE.Invoke("Remove", New Object() {userDE.Path.ToString()})
         groupDE.Close()
         userDE.Close()

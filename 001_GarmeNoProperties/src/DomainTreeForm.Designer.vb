@@ -308,10 +308,10 @@ Partial Class DomainTreeForm
     '
     'DomainTreeForm
     '
-    Me.AcceptButton = Me.BUTN_CLIC_CANCEL
+    Me.AcceptButton = Me.BUTN_CLIC_OK
     Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
     Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-    Me.CancelButton = Me.BUTN_CLIC_OK
+    Me.CancelButton = Me.BUTN_CLIC_CANCEL
     Me.ClientSize = New System.Drawing.Size(577, 362)
     Me.Controls.Add(Me.SplitContainer1)
     Me.MinimumSize = New System.Drawing.Size(585, 396)

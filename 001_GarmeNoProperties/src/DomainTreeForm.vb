@@ -99,6 +99,7 @@ Public Class DomainTreeForm
       treeView1.Nodes(SYST_TREE_NODE_SUBI.Index).ContextMenuStrip = contextMenuStrip1
     Next
     treeView1.Sort()
+    SYST_FORM_AUDS.Dispose()
 
   End Sub
 

@@ -116,10 +116,10 @@ Partial Public Class MainForm
 
             Dim _thisVersion As String = uptodate.CheckAllVersion(sNetFVersion, sCompName, LicenseStore._prodName).ToString()
 
-            Dim _newsversion As String = _thisVersion.Replace(".", "")
-            Dim _oldsversion As String = sNetFVersion.Replace(".", "")
+            Dim _newsversion As New Version(_thisVersion)
+            Dim _oldsversion As New Version(sNetFVersion)
 
-            If (Convert.ToInt32(_newsversion) > Convert.ToInt32(_oldsversion)) Then
+            If (_newsversion > _oldsversion) Then
                 If System.Windows.Forms.MessageBox.Show("We have released new updates of the product, would you like to go to the site to check out the latest changes.", "Active Directory User Editor", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question, System.Windows.Forms.MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                     Try
                         System.Diagnostics.Process.Start("http://www.product-updates.example")
@@ -233,6 +233,7 @@ Partial Public Class MainForm
             treeView1.Nodes(ss.Index).ContextMenuStrip = contextMenuStrip_OnMachine
         Next
         treeView1.Sort()
+        intvalue_.Dispose()
     End Sub
 
     Private Sub menu2_EditGroup_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -385,7 +386,8 @@ Partial Public Class MainForm
             If objUsers.Count > 0 Then
                 For m As Integer = 0 To objUsers.Count - 1
 
-                    panel_Contacts1.listView1.Items.Add("item__" + objUsers(m).ContactName.ToString(), objUsers(m).ContactName.ToString(), 0)
+                    Dim name As String = objUsers(m).ContactName.ToString()
+                    Me.Invoke(New MethodInvoker(Sub() panel_Contacts1.listView1.Items.Add("item__" + name, name, 0)))
 
                 Next
             End If
@@ -672,10 +674,10 @@ Partial Public Class MainForm
             Dim uptodate As New VersionCheckClient()
 
             Dim _thisVersion As String = uptodate.CheckAllVersion(sNetFVersion, sCompName, "alririx").ToString()
-            Dim _newsversion As String = _thisVersion.Replace(".", "")
-            Dim _oldsversion As String = sNetFVersion.Replace(".", "")
+            Dim _newsversion As New Version(_thisVersion)
+            Dim _oldsversion As New Version(sNetFVersion)
 
-            If (Convert.ToInt32(_newsversion) > Convert.ToInt32(_oldsversion)) Then
+            If (_newsversion > _oldsversion) Then
                 If System.Windows.Forms.MessageBox.Show("We have released new updates of the product, would you like to go to the site to check out the latest changes.", "Active Directory User Editor", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question, System.Windows.Forms.MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                     Try
                         System.Diagnostics.Process.Start("http://www.product-updates.example")

@@ -14,6 +14,9 @@ Public Class DirectoryTests
         Assert.Null(directory.GetContact("Nobody Here"))
         Assert.Contains("Cleo Carter", directory.GetAllContacts().Select(Function(c) c.ContactName))
         Assert.Equal({"Ann Archer", "Bob Baker"}, directory.GetGroupMembers("Sales Team").Select(Function(c) c.ContactName).OrderBy(Function(n) n).ToArray())
+        Assert.Empty(directory.GetGroupMembers("No Such Team"))
+        directory.DeleteContact("Nobody Here")
+        directory.AddContactToGroup("Nobody Here", "No Such Team")
         Dim bob As New Contact("Bob Baker")
         bob.Title = "Clerk"
         bob.State = "Texas"
@@ -36,6 +39,9 @@ Public Class DirectoryTests
         Assert.Equal("All staff", manager.GetADGroup("Staff Team").Description)
         Dim members As List(Of DirectoryUser) = manager.ListADGroupUser("Staff Team")
         Assert.Equal("Bob Baker", members.Single().UserName)
+        Assert.Empty(manager.ListADGroupUser("No Such Team"))
+        manager.DeleteADGroup("No Such Team")
+        manager.CreateADGroupContact("Nobody Here", "No Such Team")
         Assert.Equal("bob.baker", members.Single().LogonName)
         Assert.Equal("Corp Test", manager.ListADGroupUser("Sales Team").Single(Function(u) u.UserName = "Ann Archer").Company)
         Assert.Equal({"Ann Archer", "Bob Baker"}, manager.ListADGroupUserForLicense("Sales Team").Select(Function(c) c.ContactName).OrderBy(Function(n) n).ToArray())
@@ -46,8 +52,11 @@ Public Class DirectoryTests
     <Fact>
     Public Sub UserAttributesAreReadAndWrittenByKind()
         Assert.Equal("Ann", ADUserQuery.GetStringProperty("givenName", "ann.archer", Ui.Server, Ui.User, Ui.Password))
-        ADUserQuery.SetMultiValuedStringProperty("otherTelephone", "+1 555 0199", "ann.archer", Ui.Server, Ui.User, Ui.Password)
-        Assert.Contains("+1 555 0199", ADUserQuery.GetMultiValuedStringProperty("otherTelephone", "ann.archer", Ui.Server, Ui.User, Ui.Password))
+        ' The multi-valued getters' text, with its trailing "|", goes back through the setters.
+        ADUserQuery.SetMultiValuedStringProperty("otherTelephone", "+1 555 0199|+1 555 0198|", "ann.archer", Ui.Server, Ui.User, Ui.Password)
+        Assert.Equal("+1 555 0199|+1 555 0198|", ADUserQuery.GetMultiValuedStringProperty("otherTelephone", "ann.archer", Ui.Server, Ui.User, Ui.Password))
+        ActiveDirectoryAttributes.SetMultiValuedStringProperty("otherMobile", "+1 555 0197|", "Ann Archer", Ui.Server, Ui.User, Ui.Password)
+        Assert.Equal("+1 555 0197|", ActiveDirectoryAttributes.GetMultiValuedStringProperty("otherMobile", "Ann Archer", Ui.Server, Ui.User, Ui.Password))
         Assert.Contains("Property - sn", ADUserQuery.GetAllProperties("ann.archer", Ui.Server, Ui.User, Ui.Password))
         ActiveDirectoryAttributes.SetStringProperty("department", "Field sales", "Ann Archer", Ui.Server, Ui.User, Ui.Password)
         Assert.Equal("Field sales", ActiveDirectoryAttributes.GetStringProperty("department", "Ann Archer", Ui.Server, Ui.User, Ui.Password))
@@ -61,6 +70,8 @@ Public Class DirectoryTests
         ActiveDirectoryHelper.SetComputerStringProperty("location", "Front desk", "WS01", Ui.Server, Ui.User, Ui.Password)
         Assert.Equal("Front desk", ActiveDirectoryHelper.GetComputerStringProperty("location", "WS01", Ui.Server, Ui.User, Ui.Password))
         Assert.Contains("Property - description", ActiveDirectoryHelper.GetAllComputerProperties("WS01", Ui.Server, Ui.User, Ui.Password))
+        ActiveDirectoryHelper.SetComputerMultiValuedStringProperty("url", "http://ws01.corp.test|", "WS01", Ui.Server, Ui.User, Ui.Password)
+        Assert.Equal("http://ws01.corp.test|", ActiveDirectoryHelper.GetComputerMultiValuedStringProperty("url", "WS01", Ui.Server, Ui.User, Ui.Password))
     End Sub
 
     <Fact>

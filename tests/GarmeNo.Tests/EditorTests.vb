@@ -147,6 +147,7 @@ Public Class EditorTests
         form.treeView2.SelectedNode = form.treeView2.Nodes(1)
         Dim wait As Date = Date.Now.AddSeconds(10)
         While form.panel_Contacts1.listView1.Items.Count < 2 AndAlso Date.Now < wait
+            Application.DoEvents()
             Threading.Thread.Sleep(100)
         End While
         Assert.Equal({"Bob Baker", "Cleo Carter"}, Items(form.panel_Contacts1.listView1))
@@ -157,23 +158,32 @@ Public Class EditorTests
         Return ActiveDirectoryAttributes.GetStringProperty("title", "Ann Archer", Ui.Server, Ui.User, Ui.Password)
     End Function
 
+    Private Shared Function Attribute(ByVal name As String) As String
+        Return ActiveDirectoryAttributes.GetStringProperty(name, "Ann Archer", Ui.Server, Ui.User, Ui.Password)
+    End Function
+
     <Fact>
     Public Sub OpenFillsTheContactDialogAndSaveWritesItBackButCancelDoesNot()
         Dim form As MainForm = Editor.FirstStart()
         Editor.AddEntry(form, "Sales people", "Sales")
         form.treeView1.SelectedNode = form.treeView1.Nodes(0)
         form.panel_Contacts1.listView1.Items(0).Selected = True
-        Ui.Answer(Sub() Ui.Click(form.panel_Contacts1, "CtmOpen_Click"),
+        Dim shown As List(Of String) = Ui.Answer(Sub() Ui.Click(form.panel_Contacts1, "CtmOpen_Click"),
                   Sub(f)
                       Dim dialog As ContactDialog = CType(f, ContactDialog)
                       Assert.Equal({"Ann", "A", "Archer", "Springfield", "+1 555 0104", "sip:ann@corp.test", "Prefers e-mail"},
                                    {dialog.txtFN.Text, dialog.txtInitials.Text, dialog.txtLN.Text, dialog.txtCity.Text, dialog.txtMobile.Text, dialog.txtSipPhone.Text, dialog.txtNotes.Text})
                       dialog.txtTitle.Text = "Director"
                       dialog.txtPager.Text = ""
+                      dialog.cmbCountry.Text = "France"
+                      dialog.txtInitials.Text = "ABCDEFGHIJKL"
                       Ui.Click(dialog, "btnSave_Click")
                   End Sub)
         Assert.Equal("Director", Title())
-        Assert.Equal("+1 555 0103", ActiveDirectoryAttributes.GetStringProperty("pager", "Ann Archer", Ui.Server, Ui.User, Ui.Password))
+        Assert.Equal({"+1 555 0103", "France", "US", "A"}, {Attribute("pager"), Attribute("co"), Attribute("c"), Attribute("initials")})
+        ' The initials the directory refused are shown, and the status is not "done.".
+        Assert.Contains("Invalid Attribute Syntax", shown(1))
+        Assert.Equal("error.", form.panel_Contacts1._Status)
         Ui.Answer(Sub() Ui.Click(form.panel_Contacts1, "CtmOpen_Click"),
                   Sub(f)
                       CType(f, ContactDialog).txtTitle.Text = "Manager"
