@@ -40,6 +40,7 @@ Public Class ActiveDirectoryHelper
         s.AppendLine("Referral: " + options.Referral.ToString)
         s.AppendLine("Security Masks: " + options.SecurityMasks.ToString)
         s.AppendLine("Is Mutually Authenticated: " + options.IsMutuallyAuthenticated().ToString)
+        d.Dispose()
         Return s.ToString
     End Function
 

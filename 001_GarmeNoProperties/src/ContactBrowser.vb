@@ -268,7 +268,7 @@ Public Class ContactBrowser
     End Sub
 
     ''' <summary>
-    ''' Any error is swallowed silently, including the one thrown when nothing is selected.
+    ''' A failed delete is shown and the item stays; with nothing selected, nothing happens.
     ''' </summary>
     Private Sub CtmDelete_Click(ByVal sender As Object, ByVal e As EventArgs)
 
@@ -285,7 +285,8 @@ Public Class ContactBrowser
                 Me.listView1.SelectedItems(0).Remove()
             End If
 
-        Catch
+        Catch ex As Exception
+            If Me.listView1.SelectedItems.Count > 0 Then MessageBox.Show(ex.Message, String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

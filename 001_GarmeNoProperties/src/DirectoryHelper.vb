@@ -46,7 +46,8 @@ Friend Class DirectoryHelper
         Dim hostName As String
 
         ' Add the DC names into the ArrayList
-        For Each result As SearchResult In dscSearcher.FindAll()
+        Dim results As SearchResultCollection = dscSearcher.FindAll()
+        For Each result As SearchResult In results
             dc = result.GetDirectoryEntry()
 
             ' NTDS object does not have the dnshostname property
@@ -57,6 +58,8 @@ Friend Class DirectoryHelper
                 dscFound.Add(hostName)
             End If
         Next
+        results.Dispose()
+        searchRoot.Dispose()
         Return dscFound
     End Function
     Public Shared Function GetDirectoryServers() As ArrayList

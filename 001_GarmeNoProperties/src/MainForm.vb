@@ -436,7 +436,8 @@ Partial Public Class MainForm
             panel_Contacts1._Username = panel_Options1.txtUsername.Text
             panel_Contacts1._Password = panel_Options1.txtPassword.Text
 
-        Catch
+        Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Active Directory User Editor", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Asterisk)
         End Try
     End Sub
 
