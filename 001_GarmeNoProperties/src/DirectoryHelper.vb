@@ -59,6 +59,7 @@ Friend Class DirectoryHelper
             End If
         Next
         results.Dispose()
+        dscSearcher.Dispose()
         searchRoot.Dispose()
         Return dscFound
     End Function

@@ -154,10 +154,6 @@ Public Class EditorTests
         form.Close()
     End Sub
 
-    Private Shared Function Title() As String
-        Return ActiveDirectoryAttributes.GetStringProperty("title", "Ann Archer", Ui.Server, Ui.User, Ui.Password)
-    End Function
-
     Private Shared Function Attribute(ByVal name As String) As String
         Return ActiveDirectoryAttributes.GetStringProperty(name, "Ann Archer", Ui.Server, Ui.User, Ui.Password)
     End Function
@@ -179,7 +175,7 @@ Public Class EditorTests
                       dialog.txtInitials.Text = "ABCDEFGHIJKL"
                       Ui.Click(dialog, "btnSave_Click")
                   End Sub)
-        Assert.Equal("Director", Title())
+        Assert.Equal("Director", Attribute("title"))
         Assert.Equal({"+1 555 0103", "France", "US", "A"}, {Attribute("pager"), Attribute("co"), Attribute("c"), Attribute("initials")})
         ' The initials the directory refused are shown, and the status is not "done.".
         Assert.Contains("Invalid Attribute Syntax", shown(1))
@@ -189,7 +185,7 @@ Public Class EditorTests
                       CType(f, ContactDialog).txtTitle.Text = "Manager"
                       Ui.Click(f, "btnCancel_Click")
                   End Sub)
-        Assert.Equal("Director", Title())
+        Assert.Equal("Director", Attribute("title"))
         ActiveDirectoryAttributes.SetStringProperty("title", "Manager", "Ann Archer", Ui.Server, Ui.User, Ui.Password)
         form.Close()
     End Sub
