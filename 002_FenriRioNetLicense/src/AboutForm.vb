@@ -34,11 +34,13 @@ Public Partial Class AboutForm
     Private Sub btnSubmit_Click(sender As Object, e As EventArgs)
         Dim form = New AboutSupport()
         form.ShowDialog()
+        form.Dispose()
     End Sub
 
     Private Sub btnLicense_Click(sender As Object, e As EventArgs)
         Dim form = New AboutLicense()
         form.ShowDialog()
+        form.Dispose()
     End Sub
 
     ''' <summary>
