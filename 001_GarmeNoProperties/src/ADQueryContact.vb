@@ -52,11 +52,9 @@ Class ActiveDirectoryAttributes
     'pass domain information if not located in the same domain as
     'the user that is running this method
     Public Overloads Shared Function GetStringProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
-        Dim deResult As DirectoryEntry = Nothing
         Try
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -64,7 +62,7 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             ' The name is escaped so that characters such as * or parentheses in a CN match
             ' literally and cannot widen the filter.
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
@@ -74,7 +72,7 @@ Class ActiveDirectoryAttributes
             ' Only the first match is used. If no user has this CN, indexing the empty collection
             ' throws, and the exception is wrapped below. There is no empty result for that case.
             Dim results As SearchResult = mResults(0)
-            deResult = results.GetDirectoryEntry
+            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
                 ' This returns only the first value, so a multi-valued attribute loses every value
@@ -86,10 +84,7 @@ Class ActiveDirectoryAttributes
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[GetStringProperty].[" + ex.Message + "]", ex)
         Finally
-            If deResult IsNot Nothing Then deResult.Dispose()
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Function
 
@@ -131,10 +126,10 @@ Class ActiveDirectoryAttributes
     'default domain to current domain
     'with current login user
     Public Overloads Shared Function GetAllProperties(ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
         Try
+
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -142,7 +137,7 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             ' No scope is set here. DirectorySearcher defaults to Subtree, so this searches the
             ' same as the other methods.
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
@@ -169,8 +164,6 @@ Class ActiveDirectoryAttributes
             Throw New Exception("[ADQueryContact].[GetAllProperties].[" + ex.Message + "]", ex)
         Finally
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
 
     End Function
@@ -210,11 +203,9 @@ Class ActiveDirectoryAttributes
     Public Overloads Shared Function GetByteProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As Byte()
         ' Reads a binary attribute through the DirectoryEntry and not the search result. The
         ' existence check and the value therefore come from the same property collection.
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
-        Dim deResult As DirectoryEntry = Nothing
         Try
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -222,13 +213,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            deResult = results.GetDirectoryEntry
+            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
 
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
@@ -245,10 +236,7 @@ Class ActiveDirectoryAttributes
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[GetByteProperty].[" + ex.Message + "]", ex)
         Finally
-            If deResult IsNot Nothing Then deResult.Dispose()
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Function
 
@@ -290,10 +278,9 @@ Class ActiveDirectoryAttributes
     Public Overloads Shared Function GetMultiValuedStringProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
         ' Existence and values both come from the search result here, so no DirectoryEntry is
         ' opened for the read.
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
         Try
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -301,7 +288,7 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
@@ -324,8 +311,6 @@ Class ActiveDirectoryAttributes
             Throw New Exception("[ADQueryContact].[GetMultiValuedStringProperty].[" + ex.Message + "]", ex)
         Finally
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
 
     End Function
@@ -364,11 +349,9 @@ Class ActiveDirectoryAttributes
     'for any property that returns an ADSTYPE_LARGE_INTEGER
     'example: pwdLastSet
     Public Overloads Shared Function GetLargeIntProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As Long
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
-        Dim deResult As DirectoryEntry = Nothing
         Try
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'user password is good for getting information, doesn't change info
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -376,13 +359,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            deResult = results.GetDirectoryEntry
+            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
 
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
@@ -403,10 +386,7 @@ Class ActiveDirectoryAttributes
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[GetLargeIntProperty].[" + ex.Message + "]", ex)
         Finally
-            If deResult IsNot Nothing Then deResult.Dispose()
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Function
 
@@ -447,11 +427,9 @@ Class ActiveDirectoryAttributes
     Public Shared Overloads Sub SetStringProperty(ByVal PropertyName As String, ByVal Value As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
         ' The credentials need write rights on the user object. Without DomainUser, the write runs
         ' as the process account.
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
-        Dim deResult As DirectoryEntry = Nothing
         Try
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'with DomainUser info passed modify to shared directory entry of known Domain User
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -459,13 +437,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            deResult = results.GetDirectoryEntry
+            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
 
             Try
                 'check if the property exists
@@ -486,10 +464,7 @@ Class ActiveDirectoryAttributes
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[SetStringProperty].[" + ex.Message + "]", ex)
         Finally
-            If deResult IsNot Nothing Then deResult.Dispose()
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Sub
 
@@ -525,11 +500,9 @@ Class ActiveDirectoryAttributes
     'sets a AD user property value
     Public Shared Overloads Sub SetByteProperty(ByVal PropertyName As String, ByVal Value As Byte(), ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
         ' Writes the whole array as one binary value of the attribute.
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
-        Dim deResult As DirectoryEntry = Nothing
         Try
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'with DomainUser info passed modify to shared directory entry of known Domain User
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -537,13 +510,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            deResult = results.GetDirectoryEntry
+            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
 
             Try
                 ' Clearing first makes the array the only value, replacing every earlier value.
@@ -556,10 +529,7 @@ Class ActiveDirectoryAttributes
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[SetByteProperty].[" + ex.Message + "]", ex)
         Finally
-            If deResult IsNot Nothing Then deResult.Dispose()
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Sub
 
@@ -595,11 +565,9 @@ Class ActiveDirectoryAttributes
     Public Shared Overloads Sub SetMultiValuedStringProperty(ByVal PropertyName As String, ByVal Value As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
         ' Value is a pipe-delimited list, in the same format that GetMultiValuedStringProperty
         ' returns.
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
-        Dim deResult As DirectoryEntry = Nothing
         Try
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'with DomainUser info passed modify to shared directory entry of known Domain User
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -607,13 +575,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            deResult = results.GetDirectoryEntry
+            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
 
             Try
                 ' Each non-empty pipe-separated piece becomes one value. For example, "a|b|", as
@@ -630,10 +598,7 @@ Class ActiveDirectoryAttributes
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[SetMultiValuedStringProperty].[" + ex.Message + "]", ex)
         Finally
-            If deResult IsNot Nothing Then deResult.Dispose()
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Sub
 
@@ -667,11 +632,9 @@ Class ActiveDirectoryAttributes
     'example: pwdLastSet
     Public Shared Overloads Sub SetLargeIntProperty(ByVal PropertyName As String, ByVal Value As Long, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
         ' Writes a Long as an ADSI large integer, the reverse of GetLargeIntProperty.
-        Dim mDomainEntry As DirectoryEntry = Nothing
-        Dim mDirSearcher As DirectorySearcher = Nothing
         Dim mResults As SearchResultCollection = Nothing
-        Dim deResult As DirectoryEntry = Nothing
         Try
+            Dim mDomainEntry As DirectoryEntry = Nothing
             'with DomainUser info passed modify to shared directory entry of known Domain User
             If DomainUser <> "" Then
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
@@ -679,13 +642,13 @@ Class ActiveDirectoryAttributes
                 mDomainEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            mDirSearcher = New DirectorySearcher(mDomainEntry)
+            Dim mDirSearcher As New DirectorySearcher(mDomainEntry)
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
             Dim results As SearchResult = mResults(0)
-            deResult = results.GetDirectoryEntry
+            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
 
             Try
                 ' A fresh COM large-integer object carries the two 32-bit halves, because the
@@ -704,10 +667,7 @@ Class ActiveDirectoryAttributes
         Catch ex As Exception
             Throw New Exception("[ADQueryContact].[SetLargeIntProperty].[" + ex.Message + "]", ex)
         Finally
-            If deResult IsNot Nothing Then deResult.Dispose()
             If mResults IsNot Nothing Then mResults.Dispose()
-            If mDirSearcher IsNot Nothing Then mDirSearcher.Dispose()
-            If mDomainEntry IsNot Nothing Then mDomainEntry.Dispose()
         End Try
     End Sub
 

@@ -21,11 +21,10 @@ Friend Class ADUserQuery
     ''' Property getter (single value string) for the given user and domain
     ''' </summary>
     Public Overloads Shared Function GetStringProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
-        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             ' An empty DomainUser binds with the credentials of the running process, and
             ' DomainPassword is then ignored. Supplied credentials always use secure
             ' authentication.
@@ -35,7 +34,7 @@ Friend Class ADUserQuery
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             ' Subtree scope lets the account be found in any container below the domain root.
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
@@ -46,7 +45,7 @@ Friend Class ADUserQuery
             ' empty value.
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
+            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
 
             ' The presence check and the value both come from the directory entry. Only the first
             ' value is returned.
@@ -60,10 +59,7 @@ Friend Class ADUserQuery
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[GetStringProperty]." & "[" & ex.Message & "]", ex)
         Finally
-            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -103,17 +99,17 @@ Friend Class ADUserQuery
     ''' its values, one per indented line.
     ''' </summary>
     Public Overloads Shared Function GetAllProperties(ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             ' No scope is set here. DirectorySearcher defaults to Subtree, so the search matches
             ' the other methods.
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
@@ -142,8 +138,6 @@ Friend Class ADUserQuery
             Throw New Exception("[ADQueryUser].[GetAllProperties]." & "[" & ex.Message & "]", ex)
         Finally
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -171,25 +165,24 @@ Friend Class ADUserQuery
     ''' Property getter (byte()) for the given user and domain
     ''' </summary>
     Public Overloads Shared Function GetByteProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As Byte()
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
-        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
             objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
+            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
 
             If objTmpDirectoryEntry.Properties.Contains(PropertyName) Then
                 ' A non-binary attribute fails the DirectCast and surfaces as the wrapped
@@ -204,10 +197,7 @@ Friend Class ADUserQuery
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[GetByteProperty]." & "[" & ex.Message & "]", ex)
         Finally
-            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -239,17 +229,17 @@ Friend Class ADUserQuery
     ''' Property getter (multiple values string) for the given user and domain, values are delimited by "|"character
     ''' </summary>
     Public Overloads Shared Function GetMultiValuedStringProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As String
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
@@ -273,8 +263,6 @@ Friend Class ADUserQuery
             Throw New Exception("[ADQueryUser].[GetMultiValuedStringProperty]." & "[" & ex.Message & "]", ex)
         Finally
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -307,25 +295,24 @@ Friend Class ADUserQuery
     ''' Property getter (long) for the given user and domain
     ''' </summary>
     Public Overloads Shared Function GetLargeIntProperty(ByVal PropertyName As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String) As Long
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
-        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
             objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
+            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
 
             If objTmpDirectoryEntry.Properties.Contains(PropertyName) Then
 
@@ -353,10 +340,7 @@ Friend Class ADUserQuery
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[GetLargeIntProperty]." & "[" & ex.Message & "]", ex)
         Finally
-            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Function
 
@@ -388,25 +372,24 @@ Friend Class ADUserQuery
     ''' Property setter (single value string) for the given user and domain
     ''' </summary>
     Public Overloads Shared Sub SetStringProperty(ByVal PropertyName As String, ByVal Value As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
-        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
             objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
+            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
                 ' Only the first value is overwritten. Any further values of a multi-valued
@@ -430,10 +413,7 @@ Friend Class ADUserQuery
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[SetStringProperty]." & "[" & ex.Message & "]", ex)
         Finally
-            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Sub
 
@@ -466,25 +446,24 @@ Friend Class ADUserQuery
     ''' Property setter (byte()) for the given user and domain
     ''' </summary>
     Public Overloads Shared Sub SetByteProperty(ByVal PropertyName As String, ByVal Value As Byte(), ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
-        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
             objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
+            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
                 ' Clear and Add leave exactly one value, the given byte array, whatever the
@@ -500,10 +479,7 @@ Friend Class ADUserQuery
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[SetByteProperty]." & "[" & ex.Message & "]", ex)
         Finally
-            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Sub
 
@@ -536,25 +512,24 @@ Friend Class ADUserQuery
     ''' Property setter (multiple values strings) for the given user and domain. "|" is the delimiter character
     ''' </summary>
     Public Overloads Shared Sub SetMultiValuedStringProperty(ByVal PropertyName As String, ByVal Value As String, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
-        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
             objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
+            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
 
@@ -577,10 +552,7 @@ Friend Class ADUserQuery
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[SetMultiValuedStringProperty]." & "[" & ex.Message & "]", ex)
         Finally
-            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Sub
 
@@ -614,25 +586,24 @@ Friend Class ADUserQuery
     ''' Property setter (long) for the given user and domain
     ''' </summary>
     Public Overloads Shared Sub SetLargeIntProperty(ByVal PropertyName As String, ByVal Value As Long, ByVal ADUserName As String, ByVal DomainName As String, ByVal DomainUser As String, ByVal DomainPassword As String)
-        Dim objDirectoryEntry As DirectoryEntry = Nothing
-        Dim objDirectorySearcher As DirectorySearcher = Nothing
         Dim objSearchResults As SearchResultCollection = Nothing
-        Dim objTmpDirectoryEntry As DirectoryEntry = Nothing
         Try
+            Dim objDirectoryEntry As DirectoryEntry = Nothing
+
             If DomainUser <> "" Then
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 objDirectoryEntry = New DirectoryEntry("LDAP://" & DomainName)
             End If
 
-            objDirectorySearcher = New DirectorySearcher(objDirectoryEntry)
+            Dim objDirectorySearcher As DirectorySearcher = New DirectorySearcher(objDirectoryEntry)
             objDirectorySearcher.Filter = "(&(objectClass=user)(sAMAccountName=" & EscapeLdapFilterValue(ADUserName) & "))"
             objDirectorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
 
             objSearchResults = objDirectorySearcher.FindAll
             Dim objSearchResult As SearchResult = objSearchResults(0)
 
-            objTmpDirectoryEntry = objSearchResult.GetDirectoryEntry
+            Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
                 Dim lrgeInt As ActiveDs.IADsLargeInteger
@@ -656,10 +627,7 @@ Friend Class ADUserQuery
         Catch ex As Exception
             Throw New Exception("[ADQueryUser].[SetLargeIntProperty]." & "[" & ex.Message & "]", ex)
         Finally
-            If objTmpDirectoryEntry IsNot Nothing Then objTmpDirectoryEntry.Dispose()
             If objSearchResults IsNot Nothing Then objSearchResults.Dispose()
-            If objDirectorySearcher IsNot Nothing Then objDirectorySearcher.Dispose()
-            If objDirectoryEntry IsNot Nothing Then objDirectoryEntry.Dispose()
         End Try
     End Sub
 

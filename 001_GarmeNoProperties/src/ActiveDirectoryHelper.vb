@@ -54,11 +54,9 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As String
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
-        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             ' With no user name the entry binds as the current process identity and the password
             ' is ignored. Secure authentication is requested only for explicit credentials.
             If DomainUser <> "" Then
@@ -67,7 +65,7 @@ Public Class ActiveDirectoryHelper
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             ' ComputerName is escaped, so it is matched literally against the Name attribute.
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             ' Subtree scope searches down from the domain root, so the account is found in any
@@ -78,7 +76,7 @@ Public Class ActiveDirectoryHelper
             ' If several match, only the first is used.
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            ComputerEntry = searchResult.GetDirectoryEntry()
+            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             If ComputerEntry.Properties.Contains(PropertyName) Then
                 ' Only value 0 is returned; further values of a multi-valued attribute are
                 ' dropped.
@@ -91,10 +89,7 @@ Public Class ActiveDirectoryHelper
             ' kept as the inner exception.
             Throw New Exception("[ADQueryComputer].[GetStringProperty].[" + ex.Message + "]", ex)
         Finally
-            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Function
@@ -136,17 +131,16 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As String
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
 
             searchResultCollection = dirSearcher.FindAll()
@@ -174,8 +168,6 @@ Public Class ActiveDirectoryHelper
             Throw New Exception("[ADQueryComputer].[GetAllProperties].[" + ex.Message + "]", ex)
         Finally
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
     End Function
 
@@ -208,24 +200,22 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As Byte()
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
-        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            ComputerEntry = searchResult.GetDirectoryEntry()
+            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             If ComputerEntry.Properties.Contains(PropertyName) Then
                 ' The cast expects the attribute to hold a single byte array value.
                 Dim propval As Byte() = CType(ComputerEntry.Properties(PropertyName).Value, Byte())
@@ -236,10 +226,7 @@ Public Class ActiveDirectoryHelper
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[GetByteProperty].[" + ex.Message + "]", ex)
         Finally
-            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Function
@@ -274,17 +261,16 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As String
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
@@ -304,8 +290,6 @@ Public Class ActiveDirectoryHelper
             Throw New Exception("[ADQueryComputer].[GetMultiValuedStringProperty].[" + ex.Message + "]", ex)
         Finally
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Function
@@ -339,24 +323,22 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String) As Long
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
-        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            ComputerEntry = searchResult.GetDirectoryEntry()
+            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             If ComputerEntry.Properties.Contains(PropertyName) Then
                 Dim propval As Long = 0
                 ' The bound entry exposes such attributes as a COM large-integer object with two
@@ -374,10 +356,7 @@ Public Class ActiveDirectoryHelper
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[GetLargeIntProperty].[" + ex.Message + "]", ex)
         Finally
-            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Function
@@ -412,24 +391,22 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String)
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
-        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            ComputerEntry = searchResult.GetDirectoryEntry()
+            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             Try
                 ' When values exist, only value 0 is replaced and any further values stay.
                 ' Otherwise the value is added as the first.
@@ -450,10 +427,7 @@ Public Class ActiveDirectoryHelper
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[SetStringProperty].[" + ex.Message + "]", ex)
         Finally
-            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Sub
@@ -495,24 +469,22 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String)
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
-        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            ComputerEntry = searchResult.GetDirectoryEntry()
+            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             Try
                 ' Clearing first makes the write replace existing values instead of appending to
                 ' them.
@@ -525,10 +497,7 @@ Public Class ActiveDirectoryHelper
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[SetByteProperty].[" + ex.Message + "]", ex)
         Finally
-            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Sub
@@ -568,24 +537,22 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String)
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
-        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            ComputerEntry = searchResult.GetDirectoryEntry()
+            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             Try
                 ' Split drops empty pieces. "a|b|", as the getter returns it, gives "a" and "b",
                 ' and an empty Value gives none. A single value cannot contain "|".
@@ -599,10 +566,7 @@ Public Class ActiveDirectoryHelper
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[SetMultiValuedStringProperty].[" + ex.Message + "]", ex)
         Finally
-            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Sub
@@ -643,24 +607,22 @@ Public Class ActiveDirectoryHelper
         ByVal DomainUser As String, _
         ByVal DomainPassword As String)
 
-        Dim domainDirEntry As DirectoryEntry = Nothing
-        Dim dirSearcher As DirectorySearcher = Nothing
         Dim searchResultCollection As SearchResultCollection = Nothing
-        Dim ComputerEntry As DirectoryEntry = Nothing
         Try
+            Dim domainDirEntry As DirectoryEntry = Nothing
             If DomainUser <> "" Then
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName, DomainUser, DomainPassword, AuthenticationTypes.Secure)
             Else
                 domainDirEntry = New DirectoryEntry("LDAP://" + DomainName)
             End If
 
-            dirSearcher = New DirectorySearcher(domainDirEntry)
+            Dim dirSearcher As New DirectorySearcher(domainDirEntry)
             dirSearcher.Filter = "(&(objectCategory=computer)(Name=" + ActiveDirectoryAttributes.EscapeLdapFilterValue(ComputerName) + "))"
             dirSearcher.SearchScope = System.DirectoryServices.SearchScope.Subtree
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            ComputerEntry = searchResult.GetDirectoryEntry()
+            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             Try
                 Dim largeInt As ActiveDs.LargeInteger = New ActiveDs.LargeInteger
                 ' The shift is arithmetic, so the high half always fits an Int32 and keeps the
@@ -681,10 +643,7 @@ Public Class ActiveDirectoryHelper
         Catch ex As Exception
             Throw New Exception("[ADQueryComputer].[SetLargeIntProperty].[" + ex.Message + "]", ex)
         Finally
-            If ComputerEntry IsNot Nothing Then ComputerEntry.Dispose()
             If searchResultCollection IsNot Nothing Then searchResultCollection.Dispose()
-            If dirSearcher IsNot Nothing Then dirSearcher.Dispose()
-            If domainDirEntry IsNot Nothing Then domainDirEntry.Dispose()
         End Try
 
     End Sub
