@@ -51,9 +51,9 @@ Public Class VersionCheckClient
         End Set
     End Property
     
-    Public Event CheckVersionCompleted As UpdateCompletedEventHandler
+    Public Event CheckVersionCompleted As CheckVersionCompletedEventHandler
     
-    Public Event CheckAllVersionCompleted As SearchCompletedEventHandler
+    Public Event CheckAllVersionCompleted As CheckAllVersionCompletedEventHandler
     
     <System.Web.Services.Protocols.SoapDocumentMethodAttribute("CheckForNewVersion/CheckVersion", RequestNamespace:="CheckForNewVersion", ResponseNamespace:="CheckForNewVersion", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
     Public Function CheckVersion(ByVal o_v As String, ByVal o_c As String) As String
@@ -75,7 +75,7 @@ Public Class VersionCheckClient
     Private Sub OnCheckVersionOperationCompleted(ByVal arg As Object)
         If (Not (Me.CheckVersionCompletedEvent) Is Nothing) Then
             Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
-            RaiseEvent CheckVersionCompleted(Me, New StringResultCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+            RaiseEvent CheckVersionCompleted(Me, New CheckVersionCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
         End If
     End Sub
     
@@ -99,7 +99,7 @@ Public Class VersionCheckClient
     Private Sub OnCheckAllVersionOperationCompleted(ByVal arg As Object)
         If (Not (Me.CheckAllVersionCompletedEvent) Is Nothing) Then
             Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
-            RaiseEvent CheckAllVersionCompleted(Me, New SecondStringResultCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+            RaiseEvent CheckAllVersionCompleted(Me, New CheckAllVersionCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
         End If
     End Sub
     

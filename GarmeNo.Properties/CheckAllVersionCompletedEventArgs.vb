@@ -3,13 +3,12 @@ Imports System.Web.Services.Protocols
 Imports System.ComponentModel
 
 ''' <summary>
-''' Same shape as StringResultCompletedEventArgs, used for a separate web service call that returns
-''' one string.
+''' Same shape as CheckVersionCompletedEventArgs, for the CheckAllVersion call's one string.
 ''' </summary>
 <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4016"), _
  System.Diagnostics.DebuggerStepThroughAttribute(), _
  System.ComponentModel.DesignerCategoryAttribute("code")> _
-Public Class SecondStringResultCompletedEventArgs
+Public Class CheckAllVersionCompletedEventArgs
     Inherits System.ComponentModel.AsyncCompletedEventArgs
 
     Private results() As Object

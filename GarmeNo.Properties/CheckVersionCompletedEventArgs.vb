@@ -3,12 +3,12 @@ Imports System.Web.Services.Protocols
 Imports System.ComponentModel
 
 ''' <summary>
-''' Completion arguments for an asynchronous web service call that returns one string.
+''' Completion arguments of the asynchronous CheckVersion call, which returns one string.
 ''' </summary>
 <System.Diagnostics.DebuggerStepThroughAttribute(), _
  System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4016"), _
  System.ComponentModel.DesignerCategoryAttribute("code")> _
-Public Class StringResultCompletedEventArgs
+Public Class CheckVersionCompletedEventArgs
     Inherits System.ComponentModel.AsyncCompletedEventArgs
 
     Private results() As Object
