@@ -37,13 +37,13 @@ Partial Public Class MainForm
 
             If frm.DialogResult = System.Windows.Forms.DialogResult.OK Then
 
-                panel_Options1.txtPassword.Text = frm.txtPassword.Text.ToString()
-                panel_Options1.txtUsername.Text = frm.txtUsername.Text.ToString()
-                panel_Options1.comboBox1.Text = frm.comboBox1.Text.ToString()
-                panel_Options1.comboBoxDomains.Text = frm.comboBoxDomains.Text.ToString()
+                panel_Options1.txtPassword.Text = frm.txtPassword.Text
+                panel_Options1.txtUsername.Text = frm.txtUsername.Text
+                panel_Options1.comboBox1.Text = frm.comboBox1.Text
+                panel_Options1.comboBoxDomains.Text = frm.comboBoxDomains.Text
                 Try
 
-                    If Not panel_Options1.IsControllerValid(frm.comboBox1.Text.ToString()) Then
+                    If Not panel_Options1.IsControllerValid(frm.comboBox1.Text) Then
                         System.Windows.Forms.MessageBox.Show("Authentication failed, please check your credentials", "Active Directory User Editor", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Asterisk)
                     Else
                         onSaveSettings()
@@ -64,22 +64,22 @@ Partial Public Class MainForm
 
     Private Sub LoadRegMigration()
 
-        Dim GetRegKeys As String() = System.Text.RegularExpressions.Regex.Split(LicenseStore._LicStatus.ToString(), "{}")
+        Dim settings As String() = System.Text.RegularExpressions.Regex.Split(LicenseStore._LicStatus, "{}")
 
-        If GetRegKeys.GetUpperBound(0) > 1 Then
-            panel_Options1.txtUsername.Text = GetRegKeys(0).ToString()
-            panel_Options1.txtPassword.Text = GetRegKeys(1).ToString()
-            panel_Options1.comboBoxDomains.Text = GetRegKeys(2).ToString()
-            panel_Options1.comboBox1.Text = GetRegKeys(3).ToString()
+        If settings.GetUpperBound(0) > 1 Then
+            panel_Options1.txtUsername.Text = settings(0)
+            panel_Options1.txtPassword.Text = settings(1)
+            panel_Options1.comboBoxDomains.Text = settings(2)
+            panel_Options1.comboBox1.Text = settings(3)
             Dim iValuated As Int32 = 0
             treeView1.Nodes.Clear()
 
-            If GetRegKeys.GetUpperBound(0) > 5 Then
-                For i As Int32 = 4 To GetRegKeys.GetUpperBound(0) - 2
+            If settings.GetUpperBound(0) > 5 Then
+                For i As Int32 = 4 To settings.GetUpperBound(0) - 2
                     If iValuated = 0 Then
-                        treeView1.Nodes.Add("node" + GetRegKeys(i).ToString(), GetRegKeys(i).ToString())
-                        treeView1.Nodes((("node" + GetRegKeys(i).ToString()))).ToolTipText = GetRegKeys(i + 1).ToString().Replace("{server}", GetRegKeys(3).ToString())
-                        treeView1.Nodes((("node" + GetRegKeys(i).ToString()))).ContextMenuStrip = contextMenuStrip_OnMachine
+                        treeView1.Nodes.Add("node" + settings(i), settings(i))
+                        treeView1.Nodes("node" + settings(i)).ToolTipText = settings(i + 1).Replace("{server}", settings(3))
+                        treeView1.Nodes("node" + settings(i)).ContextMenuStrip = contextMenuStrip_OnMachine
                         iValuated = 1
                     Else
                         iValuated = 0
@@ -101,25 +101,24 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub MainForm_Shown(ByVal sender As Object, ByVal e As EventArgs)
-        Dim th__1 As New Thread(AddressOf checkCheckForNewVersions)
-        th__1.Start()
+        Dim updateCheck As New Thread(AddressOf CheckForNewVersions)
+        updateCheck.Start()
     End Sub
 
-    Private Shared Sub checkCheckForNewVersions()
+    Private Shared Sub CheckForNewVersions()
         Try
             Thread.Sleep(3000)
-            Dim sCompName As String = System.Environment.MachineName.ToString()
-            Dim sOsVersion As String = System.Environment.OSVersion.ToString()
-            Dim sNetFVersion As String = Application.ProductVersion.ToString()
+            Dim sCompName As String = System.Environment.MachineName
+            Dim sNetFVersion As String = Application.ProductVersion
 
-            Dim uptodate As New VersionCheckClient()
+            Dim versionCheck As New VersionCheckClient()
 
-            Dim _thisVersion As String = uptodate.CheckAllVersion(sNetFVersion, sCompName, LicenseStore._prodName).ToString()
+            Dim latestVersion As String = versionCheck.CheckAllVersion(sNetFVersion, sCompName, LicenseStore._prodName)
 
-            Dim _newsversion As New Version(_thisVersion)
-            Dim _oldsversion As New Version(sNetFVersion)
+            Dim newVersion As New Version(latestVersion)
+            Dim currentVersion As New Version(sNetFVersion)
 
-            If (_newsversion > _oldsversion) Then
+            If newVersion > currentVersion Then
                 If System.Windows.Forms.MessageBox.Show("We have released new updates of the product, would you like to go to the site to check out the latest changes.", "Active Directory User Editor", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question, System.Windows.Forms.MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                     Try
                         System.Diagnostics.Process.Start("http://www.product-updates.example")
@@ -133,11 +132,11 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub menu7_about_Click(ByVal sender As Object, ByVal e As EventArgs)
-        FenriRio.Net.License.Lic.ApplicationName = System.Windows.Forms.Application.ProductName.ToString()
-        FenriRio.Net.License.Lic.RegVersion = System.Windows.Forms.Application.ProductVersion.ToString()
+        FenriRio.Net.License.Lic.ApplicationName = System.Windows.Forms.Application.ProductName
+        FenriRio.Net.License.Lic.RegVersion = System.Windows.Forms.Application.ProductVersion
 
-        Dim england As New FenriRio.Net.License.AboutForm()
-        england.ShowDialog()
+        Dim aboutForm As New FenriRio.Net.License.AboutForm()
+        aboutForm.ShowDialog()
     End Sub
 
     Private Sub menu7_RegisterFileTypes_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -164,76 +163,76 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub does_OU_Tree_Reload()
-        Dim intvalue_ As New DomainTreeForm()
-        intvalue_._Domain = panel_Options1.comboBox1.Text.ToString()
-        intvalue_.treeView1.Nodes.Clear()
-        intvalue_.treeView1.ImageList = sharedIcons
+        Dim domainTree As New DomainTreeForm()
+        domainTree._Domain = panel_Options1.comboBox1.Text
+        domainTree.treeView1.Nodes.Clear()
+        domainTree.treeView1.ImageList = sharedIcons
 
-        For Each ss As TreeNode In treeView1.Nodes
-            intvalue_.treeView1.Nodes.Add(ss.Name, ss.Text)
-            intvalue_.treeView1.Nodes(ss.Name.ToString()).ToolTipText = ss.ToolTipText.ToString()
-            intvalue_.treeView1.Nodes(ss.Name.ToString()).ContextMenuStrip = intvalue_.contextMenuStrip1
+        For Each node As TreeNode In treeView1.Nodes
+            domainTree.treeView1.Nodes.Add(node.Name, node.Text)
+            domainTree.treeView1.Nodes(node.Name).ToolTipText = node.ToolTipText
+            domainTree.treeView1.Nodes(node.Name).ContextMenuStrip = domainTree.contextMenuStrip1
         Next
-        intvalue_.treeView1.SelectedNode = treeView1.SelectedNode
-        intvalue_.treeView1.Focus()
-        intvalue_.ShowDialog()
+        domainTree.treeView1.SelectedNode = treeView1.SelectedNode
+        domainTree.treeView1.Focus()
+        domainTree.ShowDialog()
         treeView1.Nodes.Clear()
 
 
-        For Each ss As TreeNode In intvalue_.treeView1.Nodes
-            treeView1.Nodes.Add(ss.Name, ss.Text)
-            treeView1.Nodes(ss.Name.ToString()).ToolTipText = ss.ToolTipText.ToString()
-            treeView1.Nodes(ss.Name.ToString()).ContextMenuStrip = contextMenuStrip_OnMachine
+        For Each node As TreeNode In domainTree.treeView1.Nodes
+            treeView1.Nodes.Add(node.Name, node.Text)
+            treeView1.Nodes(node.Name).ToolTipText = node.ToolTipText
+            treeView1.Nodes(node.Name).ContextMenuStrip = contextMenuStrip_OnMachine
         Next
         treeView1.Sort()
     End Sub
 
     Private Sub OU_Tree(ByVal StrVal As String)
-        Dim intvalue_ As New NodeSelectionForm()
-        intvalue_.treeView1.ImageList = sharedIcons
-        Dim uLogin As String = panel_Options1.comboBox1.Text.ToString()
+        Dim nodeSelection As New NodeSelectionForm()
+        nodeSelection.treeView1.ImageList = sharedIcons
+        Dim server As String = panel_Options1.comboBox1.Text
         Dim uPassw As String = "password"
         Cursor.Current = Cursors.WaitCursor
 
         If StrVal = "_EDIT_" Then
-            intvalue_.Text = "Edit domain"
-            intvalue_.label3.Text = "Update this domain with a new name."
-            intvalue_.textBox1.Text = treeView1.SelectedNode.Text.ToString()
+            nodeSelection.Text = "Edit domain"
+            nodeSelection.label3.Text = "Update this domain with a new name."
+            nodeSelection.textBox1.Text = treeView1.SelectedNode.Text
         End If
-        intvalue_.treeView1.BeginUpdate()
+        nodeSelection.treeView1.BeginUpdate()
 
-        Dim al As New TreeNode(If(uLogin = "", Environment.GetEnvironmentVariable("USERDOMAIN") & "\", uLogin))
-        al.ToolTipText = "Your domain"
-        al.Name = "__DOMAIN_ROOT"
-        al.Tag = "LDAP://" + uLogin
-        intvalue_.treeView1.Nodes.Add(al)
+        Dim rootNode As New TreeNode(If(server = "", Environment.GetEnvironmentVariable("USERDOMAIN") & "\", server))
+        rootNode.ToolTipText = "Your domain"
+        rootNode.Name = DomainRootName
+        rootNode.Tag = "LDAP://" + server
+        nodeSelection.treeView1.Nodes.Add(rootNode)
         'get child nodes
-        AddChildNodes(al, uPassw)
+        AddChildNodes(rootNode, uPassw)
 
-        If intvalue_.treeView1.Nodes.Count = 1 Then
-            intvalue_.treeView1.Nodes(0).Expand()
+        If nodeSelection.treeView1.Nodes.Count = 1 Then
+            nodeSelection.treeView1.Nodes(0).Expand()
         End If
 
-        intvalue_.treeView1.EndUpdate()
+        nodeSelection.treeView1.EndUpdate()
         Cursor.Current = Cursors.[Default]
-        intvalue_.ShowDialog()
+        nodeSelection.ShowDialog()
 
-        If intvalue_.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        If nodeSelection.DialogResult = System.Windows.Forms.DialogResult.OK Then
             If StrVal = "_CREATE_" Then
-                treeView1.Nodes.Add("node" & intvalue_.textBox1.Text.ToString(), intvalue_.textBox1.Text.ToString())
-                treeView1.Nodes(("node" + intvalue_.textBox1.Text.ToString())).ToolTipText = intvalue_.treeView1.SelectedNode.ToolTipText.ToString()
+                treeView1.Nodes.Add("node" & nodeSelection.textBox1.Text, nodeSelection.textBox1.Text)
+                treeView1.Nodes("node" + nodeSelection.textBox1.Text).ToolTipText = nodeSelection.treeView1.SelectedNode.ToolTipText
             ElseIf StrVal = "_EDIT_" Then
-                treeView1.SelectedNode.Text = intvalue_.textBox1.Text.ToString()
-                treeView1.SelectedNode.ToolTipText = intvalue_.treeView1.SelectedNode.ToolTipText.ToString()
+                treeView1.SelectedNode.Text = nodeSelection.textBox1.Text
+                treeView1.SelectedNode.ToolTipText = nodeSelection.treeView1.SelectedNode.ToolTipText
                 treeView1.Sort()
             End If
         End If
 
-        For Each ss As TreeNode In treeView1.Nodes
-            treeView1.Nodes(ss.Index).ContextMenuStrip = contextMenuStrip_OnMachine
+        For Each node As TreeNode In treeView1.Nodes
+            node.ContextMenuStrip = contextMenuStrip_OnMachine
         Next
         treeView1.Sort()
-        intvalue_.Dispose()
+        nodeSelection.Dispose()
     End Sub
 
     Private Sub menu2_EditGroup_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -246,22 +245,21 @@ Partial Public Class MainForm
     End Sub
 
     Friend Sub onSaveSettings()
-        Dim GetKeys As String = String.Empty
-        Dim GetDomainRoot As TreeNodeCollection = treeView1.Nodes
-        GetKeys = GetKeys + panel_Options1.txtUsername.Text.ToString() + "{}"
-        GetKeys = GetKeys + panel_Options1.txtPassword.Text.ToString() + "{}"
-        GetKeys = GetKeys + panel_Options1.comboBoxDomains.Text.ToString() + "{}"
-        GetKeys = GetKeys + panel_Options1.comboBox1.Text.ToString() + "{}"
+        Dim settings As String = String.Empty
+        settings = settings + panel_Options1.txtUsername.Text + "{}"
+        settings = settings + panel_Options1.txtPassword.Text + "{}"
+        settings = settings + panel_Options1.comboBoxDomains.Text + "{}"
+        settings = settings + panel_Options1.comboBox1.Text + "{}"
 
-        For Each ss As TreeNode In GetDomainRoot
-            GetKeys = GetKeys + ss.Text.ToString() + "{}"
-            Dim path As String = ss.ToolTipText.ToString()
+        For Each node As TreeNode In treeView1.Nodes
+            settings = settings + node.Text + "{}"
+            Dim path As String = node.ToolTipText
             For l As Integer = 0 To panel_Options1.comboBox1.Items.Count - 1 Step 1
                 path = path.Replace(panel_Options1.comboBox1.Items(l).ToString(), "{server}")
             Next
-            GetKeys = GetKeys + path + "{}"
+            settings = settings + path + "{}"
         Next
-        LicenseStore.WriteLicense(GetKeys.ToString())
+        LicenseStore.WriteLicense(settings)
     End Sub
 
     Private Sub btn_Contacts_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -303,7 +301,7 @@ Partial Public Class MainForm
                         panel_Options1.Visible = False
 
                         Try
-                            panel_Contacts1.label1.Text = treeView1.SelectedNode.Text.ToString()
+                            panel_Contacts1.label1.Text = treeView1.SelectedNode.Text
                         Catch
                         End Try
 
@@ -323,7 +321,7 @@ Partial Public Class MainForm
                         End If
 
                         Try
-                            If treeView1.SelectedNode.ToolTipText.ToString().Length = 0 Then
+                            If treeView1.SelectedNode.ToolTipText.Length = 0 Then
                                 treeView1.SelectedNode = treeView1.Nodes(0)
                             End If
                         Catch
@@ -338,9 +336,9 @@ Partial Public Class MainForm
                         panel_Contacts1._Username = panel_Options1.txtUsername.Text
                         panel_Contacts1._Password = panel_Options1.txtPassword.Text
 
-                        Dim getAllShares As New Thread(AddressOf getAllUsersInTreeNode)
-                        getAllShares.SetApartmentState(ApartmentState.MTA)
-                        getAllShares.Start()
+                        Dim listUsers As New Thread(AddressOf getAllUsersInTreeNode)
+                        listUsers.SetApartmentState(ApartmentState.MTA)
+                        listUsers.Start()
                     Else
                         panel_Contacts1.Visible = False
                         panel_FrontPage1.Visible = True
@@ -354,9 +352,9 @@ Partial Public Class MainForm
         ElseIf treeView2.SelectedNode.Index = 2 Then
             If WizardCheck() Then
                 panel_Groups1.listView1.Clear()
-                For Each ss As TreeNode In treeView1.Nodes
-                    panel_Groups1.listView1.Items.Add("Item_" + ss.Text, ss.Text, 0)
-                    panel_Groups1.listView1.Items(("Item_" + ss.Text)).Group = panel_Groups1.listView1.Groups(ss.Text.Substring(0, 1).ToUpper())
+                For Each node As TreeNode In treeView1.Nodes
+                    panel_Groups1.listView1.Items.Add("Item_" + node.Text, node.Text, 0)
+                    panel_Groups1.listView1.Items("Item_" + node.Text).Group = panel_Groups1.listView1.Groups(node.Text.Substring(0, 1).ToUpper())
                 Next
 
                 panel_Contacts1.Visible = False
@@ -379,14 +377,14 @@ Partial Public Class MainForm
 
     Private Sub getAllUsersInTreeNode()
         Try
-            Dim rootDomain As String = treeView1.SelectedNode.ToolTipText.ToString()
+            Dim rootDomain As String = treeView1.SelectedNode.ToolTipText
             Dim LDAP As New ContactDirectory(rootDomain, panel_Options1.txtUsername.Text, panel_Options1.txtPassword.Text)
 
             Dim objUsers As List(Of Contact) = LDAP.GetAllContacts()
             If objUsers.Count > 0 Then
                 For m As Integer = 0 To objUsers.Count - 1
 
-                    Dim name As String = objUsers(m).ContactName.ToString()
+                    Dim name As String = objUsers(m).ContactName
                     Me.Invoke(New MethodInvoker(Sub() panel_Contacts1.listView1.Items.Add("item__" + name, name, 0)))
 
                 Next
@@ -396,7 +394,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub treeView1_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs)
-        panel_Contacts1.label1.Text = treeView1.SelectedNode.Text.ToString()
+        panel_Contacts1.label1.Text = treeView1.SelectedNode.Text
         panel_Contacts1.Visible = True
         panel_FrontPage1.Visible = False
         panel_Groups1.Visible = False
@@ -417,7 +415,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
         Try
-            Dim rootDomain As String = treeView1.SelectedNode.ToolTipText.ToString()
+            Dim rootDomain As String = treeView1.SelectedNode.ToolTipText
             Dim LDAP As New ContactDirectory(rootDomain, panel_Options1.txtUsername.Text, panel_Options1.txtPassword.Text)
             panel_Contacts1.listView1.Clear()
             panel_Contacts1.listView1.LargeImageList = panel_Contacts1.imgListLarge
@@ -426,11 +424,11 @@ Partial Public Class MainForm
             Dim objUsers As List(Of Contact) = LDAP.GetAllContacts()
             If objUsers.Count > 0 Then
                 For m As Integer = 0 To objUsers.Count - 1
-                    panel_Contacts1.listView1.Items.Add("User__" + objUsers(m).ToString(), objUsers(m).ContactName.ToString(), 0)
+                    panel_Contacts1.listView1.Items.Add("User__" + objUsers(m).ToString(), objUsers(m).ContactName, 0)
                 Next
             End If
 
-            panel_Contacts1._LdapLocation = treeView1.SelectedNode.ToolTipText.ToString()
+            panel_Contacts1._LdapLocation = treeView1.SelectedNode.ToolTipText
             panel_Contacts1.listView1.ContextMenuStrip = panel_Contacts1.ctmSelectedContact
             panel_Contacts1._Domain = panel_Options1.comboBox1.Text
             panel_Contacts1._Username = panel_Options1.txtUsername.Text
@@ -459,8 +457,8 @@ Partial Public Class MainForm
 
     Private Sub menu5_Delete_Click(ByVal sender As Object, ByVal e As EventArgs)
         If treeView1.Nodes.Count > 0 Then
-            Dim ff As New ContactDialog(False, String.Empty)
-            ff.ShowDialog(Me)
+            Dim contactDialog As New ContactDialog(False, String.Empty)
+            contactDialog.ShowDialog(Me)
 
         Else
 
@@ -484,7 +482,7 @@ Partial Public Class MainForm
         End If
         Try
 
-            panel_Contacts1.label1.Text = treeView1.SelectedNode.Text.ToString()
+            panel_Contacts1.label1.Text = treeView1.SelectedNode.Text
             panel_Contacts1.Visible = True
             panel_FrontPage1.Visible = False
             panel_Groups1.Visible = False
@@ -504,7 +502,7 @@ Partial Public Class MainForm
                 System.Windows.Forms.MessageBox.Show("Password field cannot be empty. Please provide a password.", "Verify password field", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            Dim rootDomain As String = treeView1.SelectedNode.ToolTipText.ToString()
+            Dim rootDomain As String = treeView1.SelectedNode.ToolTipText
             Dim LDAP As New ContactDirectory(rootDomain, panel_Options1.txtUsername.Text, panel_Options1.txtPassword.Text)
             panel_Contacts1.listView1.Clear()
             panel_Contacts1.listView1.LargeImageList = panel_Contacts1.imgListLarge
@@ -513,7 +511,7 @@ Partial Public Class MainForm
             Dim objUsers As List(Of Contact) = LDAP.GetAllContacts()
             If objUsers.Count > 0 Then
                 For m As Integer = 0 To objUsers.Count - 1
-                    panel_Contacts1.listView1.Items.Add("items__" + objUsers(m).ContactName.ToString(), objUsers(m).ContactName.ToString(), 0)
+                    panel_Contacts1.listView1.Items.Add("items__" + objUsers(m).ContactName, objUsers(m).ContactName, 0)
                 Next
             End If
             panel_Contacts1._Domain = panel_Options1.comboBox1.Text
@@ -546,16 +544,16 @@ Partial Public Class MainForm
             ' add ordered children
             For Each child As String In children
                 Dim value As String = CStr(values(child))
-                Dim bnode As New TreeNode(child)
-                bnode.Tag = value
-                bnode.ToolTipText = value
-                bnode.Name = Guid.NewGuid().ToString()
-                Dim intclassProperty As Integer = DirectoryHelper.GetNameComponentType(child)
-                If intclassProperty = 2 OrElse child.ToLower() = ("dc" + rootDomain + "s").ToLower() Then
-                    bnode.Text = bnode.Text.Remove(0, 3)
-                    bnode.ImageIndex = intclassProperty
-                    node.Nodes.Add(bnode)
-                    AddChildNodes(bnode, rootDomain)
+                Dim childNode As New TreeNode(child)
+                childNode.Tag = value
+                childNode.ToolTipText = value
+                childNode.Name = Guid.NewGuid().ToString()
+                Dim nameType As Integer = DirectoryHelper.GetNameComponentType(child)
+                If nameType = 2 OrElse child.ToLower() = ("dc" + rootDomain + "s").ToLower() Then
+                    childNode.Text = childNode.Text.Remove(0, 3)
+                    childNode.ImageIndex = nameType
+                    node.Nodes.Add(childNode)
+                    AddChildNodes(childNode, rootDomain)
                 End If
             Next
         Catch
@@ -650,12 +648,12 @@ Partial Public Class MainForm
 
     Private Sub menu3_GroupFiltering_Click(ByVal sender As Object, ByVal e As EventArgs)
         If treeView1.Nodes.Count > 0 Then
-            Dim ff As New ContactDialog(True, treeView1.SelectedNode.ToolTipText.ToString())
-            ff.ShowDialog(Me)
+            Dim contactDialog As New ContactDialog(True, treeView1.SelectedNode.ToolTipText)
+            contactDialog.ShowDialog(Me)
 
-            If ff.DialogResult = System.Windows.Forms.DialogResult.OK Then
+            If contactDialog.DialogResult = System.Windows.Forms.DialogResult.OK Then
                 System.Windows.Forms.MessageBox.Show("Ok group was deleted")
-                Dim LDAP As New ContactDirectory("LDAP://" + panel_Options1.comboBox1.Text.ToString(), panel_Options1.txtUsername.Text.ToString(), panel_Options1.txtPassword.Text.ToString())
+                Dim LDAP As New ContactDirectory("LDAP://" + panel_Options1.comboBox1.Text, panel_Options1.txtUsername.Text, panel_Options1.txtPassword.Text)
                 LDAP.AddContactToOU(New Contact("CN=Corvant Support"))
             End If
         Else
@@ -668,17 +666,16 @@ Partial Public Class MainForm
     Private Sub menu7_CheckNewVersion_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Cursor.Current = Cursors.WaitCursor
-            Dim sCompName As String = System.Environment.MachineName.ToString()
-            Dim sOsVersion As String = System.Environment.OSVersion.ToString()
-            Dim sNetFVersion As String = Application.ProductVersion.ToString()
+            Dim sCompName As String = System.Environment.MachineName
+            Dim sNetFVersion As String = Application.ProductVersion
 
-            Dim uptodate As New VersionCheckClient()
+            Dim versionCheck As New VersionCheckClient()
 
-            Dim _thisVersion As String = uptodate.CheckAllVersion(sNetFVersion, sCompName, "alririx").ToString()
-            Dim _newsversion As New Version(_thisVersion)
-            Dim _oldsversion As New Version(sNetFVersion)
+            Dim latestVersion As String = versionCheck.CheckAllVersion(sNetFVersion, sCompName, LicenseStore._prodName)
+            Dim newVersion As New Version(latestVersion)
+            Dim currentVersion As New Version(sNetFVersion)
 
-            If (_newsversion > _oldsversion) Then
+            If newVersion > currentVersion Then
                 If System.Windows.Forms.MessageBox.Show("We have released new updates of the product, would you like to go to the site to check out the latest changes.", "Active Directory User Editor", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question, System.Windows.Forms.MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                     Try
                         System.Diagnostics.Process.Start("http://www.product-updates.example")

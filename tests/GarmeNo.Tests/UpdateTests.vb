@@ -40,7 +40,7 @@ Public Class UpdateTests
         WithService(8091, "1.0.0.1",
                     Sub()
                         Assert.Contains("We have released new updates", Check(form))
-                        Dim background As List(Of String) = Ui.Answer(Sub() GetType(MainForm).GetMethod("checkCheckForNewVersions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing),
+                        Dim background As List(Of String) = Ui.Answer(Sub() GetType(MainForm).GetMethod("CheckForNewVersions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing),
                                                                       Sub(f) f.DialogResult = DialogResult.No)
                         Assert.Contains("We have released new updates", background.Single())
                     End Sub)
