@@ -15,7 +15,7 @@ Public Class DomainTreeForm
 #Region "User Interface"
 
   Private Sub SYST_CMNU_PROP_Click(ByVal sender As Object, ByVal e As EventArgs)
-    AudProp(TextDecoder.ᙂ)
+    AddOrRenameEntry(TextDecoder.ᙂ)
   End Sub
 
   Private Sub DEL_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -33,7 +33,7 @@ Public Class DomainTreeForm
   End Sub
 
   Private Sub SYST_CMNU_ADD_CONT_Click(ByVal sender As Object, ByVal e As EventArgs)
-    AudProp(TextDecoder.ᙈ)
+    AddOrRenameEntry(TextDecoder.ᙈ)
   End Sub
 
   Private Sub SYST_TREE_MOUSE_CLICK_Click(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs)
@@ -46,60 +46,58 @@ Public Class DomainTreeForm
   ''' Fills a NodeSelectionForm with the domain's container tree, shows it, and on OK adds or
   ''' renames an entry depending on prop.
   ''' </summary>
-  Private Sub AudProp(ByVal prop As String)
+  Private Sub AddOrRenameEntry(ByVal prop As String)
 
-    Dim SYST_FORM_AUDS As New NodeSelectionForm
+    Dim nodeSelection As New NodeSelectionForm
 
-    SYST_FORM_AUDS.treeView1.ImageList = treeImages
-    Dim strCuDom As String = _Domain
-    Dim objCuADs As String = TextDecoder.ᙊ
+    nodeSelection.treeView1.ImageList = treeImages
 
     Cursor.Current = Cursors.WaitCursor
 
     If prop = TextDecoder.ᙘ Then
-      SYST_FORM_AUDS.Text = TextDecoder.ᙎ
-      SYST_FORM_AUDS.label3.Text = TextDecoder.ᙾ
-      SYST_FORM_AUDS.textBox1.Text = treeView1.SelectedNode.Text.ToString
+      nodeSelection.Text = TextDecoder.ᙎ
+      nodeSelection.label3.Text = TextDecoder.ᙾ
+      nodeSelection.textBox1.Text = treeView1.SelectedNode.Text
     End If
 
-    SYST_FORM_AUDS.treeView1.BeginUpdate()
+    nodeSelection.treeView1.BeginUpdate()
     Dim rootNode As New TreeNode( _
-    If(strCuDom = "", Environment.GetEnvironmentVariable(TextDecoder.ᙒ) & TextDecoder.ᙔ, strCuDom))
+    If(_Domain = "", Environment.GetEnvironmentVariable(TextDecoder.ᙒ) & TextDecoder.ᙔ, _Domain))
     rootNode.ToolTipText = TextDecoder.ᙖ
     rootNode.Name = TextDecoder.ᙀ
-    rootNode.Tag = TextDecoder.ᙚ & strCuDom
-    SYST_FORM_AUDS.treeView1.Nodes.Add(rootNode)
-    LoadTree(rootNode, objCuADs)
+    rootNode.Tag = TextDecoder.ᙚ & _Domain
+    nodeSelection.treeView1.Nodes.Add(rootNode)
+    LoadTree(rootNode, TextDecoder.ᙊ)
 
     ' With a single root, it is expanded so the picker opens showing the first level.
-    If SYST_FORM_AUDS.treeView1.Nodes.Count = 1 Then SYST_FORM_AUDS.treeView1.Nodes(0).Expand()
+    If nodeSelection.treeView1.Nodes.Count = 1 Then nodeSelection.treeView1.Nodes(0).Expand()
 
-    SYST_FORM_AUDS.treeView1.EndUpdate()
+    nodeSelection.treeView1.EndUpdate()
     ' The wait cursor is reset before ShowDialog so the modal picker opens with the normal cursor.
     Cursor.Current = Cursors.Default
-    SYST_FORM_AUDS.ShowDialog()
+    nodeSelection.ShowDialog()
 
-    If SYST_FORM_AUDS.DialogResult = DialogResult.OK Then
+    If nodeSelection.DialogResult = DialogResult.OK Then
 
       If prop = TextDecoder.ᙙ Then
-        treeView1.Nodes.Add(TextDecoder.ᙞ & SYST_FORM_AUDS.textBox1.Text.ToString, SYST_FORM_AUDS.textBox1.Text.ToString)
+        treeView1.Nodes.Add(TextDecoder.ᙞ & nodeSelection.textBox1.Text, nodeSelection.textBox1.Text)
         treeView1.Nodes( _
-            TextDecoder.ᙠ & SYST_FORM_AUDS.textBox1.Text.ToString) _
-            .ToolTipText = SYST_FORM_AUDS.treeView1.SelectedNode.ToolTipText.ToString
+            TextDecoder.ᙠ & nodeSelection.textBox1.Text) _
+            .ToolTipText = nodeSelection.treeView1.SelectedNode.ToolTipText
       ElseIf prop = TextDecoder.ᙢ Then
-        treeView1.SelectedNode.Text = SYST_FORM_AUDS.textBox1.Text.ToString
-        treeView1.SelectedNode.ToolTipText = SYST_FORM_AUDS.treeView1.SelectedNode.ToolTipText.ToString
+        treeView1.SelectedNode.Text = nodeSelection.textBox1.Text
+        treeView1.SelectedNode.ToolTipText = nodeSelection.treeView1.SelectedNode.ToolTipText
         treeView1.Sort()
       End If
     End If
 
     ' Nodes added here get no context menu of their own, so every top-level node is given
     ' contextMenuStrip1 again.
-    For Each SYST_TREE_NODE_SUBI As TreeNode In treeView1.Nodes
-      treeView1.Nodes(SYST_TREE_NODE_SUBI.Index).ContextMenuStrip = contextMenuStrip1
+    For Each node As TreeNode In treeView1.Nodes
+      node.ContextMenuStrip = contextMenuStrip1
     Next
     treeView1.Sort()
-    SYST_FORM_AUDS.Dispose()
+    nodeSelection.Dispose()
 
   End Sub
 
@@ -150,14 +148,14 @@ Public Class DomainTreeForm
   End Sub
 
   Private Sub treeView1_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs)
-    textBox1.Text = treeView1.SelectedNode.ToolTipText.ToString
+    textBox1.Text = treeView1.SelectedNode.ToolTipText
   End Sub
 
   Private Sub SYST_ACTN_PROP_Click(ByVal sender As Object, ByVal e As EventArgs)
-    Dim SYST_FORM_OPTN_DOMAINS As New ServerSelectionForm
-    SYST_FORM_OPTN_DOMAINS._Domain = _Domain
-    SYST_FORM_OPTN_DOMAINS.label2.Text = _Domain
-    SYST_FORM_OPTN_DOMAINS.ShowDialog()
+    Dim serverSelection As New ServerSelectionForm
+    serverSelection._Domain = _Domain
+    serverSelection.label2.Text = _Domain
+    serverSelection.ShowDialog()
   End Sub
 
 #End Region
