@@ -41,7 +41,7 @@ Partial Class NavigationControl
         Me.kButton_options.Size = New System.Drawing.Size(95, 110)
         Me.kButton_options.TabIndex = 10
         Me.kButton_options.TextCtrl = "Options"
-        AddHandler Me.kButton_options.Click, New System.EventHandler(AddressOf Me.kButton1_Click_2)
+        AddHandler Me.kButton_options.Click, New System.EventHandler(AddressOf Me.kButton_options_Click)
         '
         'kButton_contacts
         '
@@ -56,7 +56,7 @@ Partial Class NavigationControl
         Me.kButton_contacts.Size = New System.Drawing.Size(95, 110)
         Me.kButton_contacts.TabIndex = 8
         Me.kButton_contacts.TextCtrl = "Contacts"
-        AddHandler Me.kButton_contacts.Click, New System.EventHandler(AddressOf Me.kButton1_Click)
+        AddHandler Me.kButton_contacts.Click, New System.EventHandler(AddressOf Me.kButton_contacts_Click)
         '
         'kButton_groups
         '
@@ -71,7 +71,7 @@ Partial Class NavigationControl
         Me.kButton_groups.Size = New System.Drawing.Size(95, 110)
         Me.kButton_groups.TabIndex = 7
         Me.kButton_groups.TextCtrl = "Groups"
-        AddHandler Me.kButton_groups.Click, New System.EventHandler(AddressOf Me.kButton1_Click_1)
+        AddHandler Me.kButton_groups.Click, New System.EventHandler(AddressOf Me.kButton_groups_Click)
         '
         'panel1
         '

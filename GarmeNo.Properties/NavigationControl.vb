@@ -10,9 +10,9 @@ Public Partial Class NavigationControl
     End Sub
 
     ''' <summary>
-    ''' Handles kButton_groups. Exactly one of the four panels is left visible.
+    ''' Exactly one of the four panels is left visible.
     ''' </summary>
-    Private Sub kButton1_Click_1(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub kButton_groups_Click(ByVal sender As Object, ByVal e As EventArgs)
         CurrentForm.panel_Contacts1.Visible = True
         CurrentForm.panel_FrontPage1.Visible = False
         CurrentForm.panel_Groups1.Visible = False
@@ -22,10 +22,7 @@ Public Partial Class NavigationControl
         CurrentForm.treeView2.SelectedNode = CurrentForm.treeView2.Nodes(1)
     End Sub
 
-    ''' <summary>
-    ''' Handles kButton_options.
-    ''' </summary>
-    Private Sub kButton1_Click_2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub kButton_options_Click(ByVal sender As Object, ByVal e As EventArgs)
         CurrentForm.panel_Contacts1.Visible = False
         CurrentForm.panel_FrontPage1.Visible = False
         CurrentForm.panel_Groups1.Visible = False
@@ -35,10 +32,7 @@ Public Partial Class NavigationControl
         CurrentForm.treeView2.SelectedNode = CurrentForm.treeView2.Nodes(3)
     End Sub
 
-    ''' <summary>
-    ''' Handles kButton_contacts.
-    ''' </summary>
-    Private Sub kButton1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub kButton_contacts_Click(ByVal sender As Object, ByVal e As EventArgs)
         CurrentForm.panel_Contacts1.Visible = False
         CurrentForm.panel_FrontPage1.Visible = False
         CurrentForm.panel_Groups1.Visible = True

@@ -278,11 +278,11 @@ Public Class EditorTests
         Dim panels As Control() = {form.panel_FrontPage1, form.panel_Contacts1, form.panel_Groups1, form.panel_Options1}
         Dim visible As Func(Of Control) = Function() panels.Single(Function(p) p.Visible)
         Dim front As NavigationControl = form.panel_FrontPage1
-        Ui.Click(front, "kButton1_Click")
+        Ui.Click(front, "kButton_contacts_Click")
         Assert.Same(form.panel_Groups1, visible())
-        Ui.Click(front, "kButton1_Click_1")
+        Ui.Click(front, "kButton_groups_Click")
         Assert.Same(form.panel_Contacts1, visible())
-        Ui.Click(front, "kButton1_Click_2")
+        Ui.Click(front, "kButton_options_Click")
         Assert.Same(form.panel_Options1, visible())
         Ui.Click(form, "btn_Contacts_Click")
         Assert.Same(form.panel_FrontPage1, visible())
