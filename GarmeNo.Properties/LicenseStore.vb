@@ -5,27 +5,27 @@ Imports System.Text
 Friend Class LicenseStore
 
     Friend Shared Function CheckLicense() As Integer
-        Dim folderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\" & Application.ProductName.ToString()
-        Dim licenseName As String = Encrypt(Application.ProductName.ToString()) & ".lic"
+        Dim folderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\" & Application.ProductName
+        Dim licenseName As String = Encrypt(Application.ProductName) & ".lic"
         Dim fileName As String = EncodeSpecialChars(licenseName)
         If Not Directory.Exists(folderPath) Then
             Directory.CreateDirectory(folderPath)
         End If
-        If File.Exists(folderPath & "\" & fileName.ToString()) Then
-            _LicStatus = ReadLicenseFile(folderPath & "\" & fileName.ToString())
+        If File.Exists(folderPath & "\" & fileName) Then
+            _LicStatus = ReadLicenseFile(folderPath & "\" & fileName)
             Return 401
         End If
         Return 402
     End Function
 
     Friend Shared Function GetLicenseFilePath() As String
-        Dim folderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\" & Application.ProductName.ToString()
-        Dim licenseName As String = Encrypt(Application.ProductName.ToString()) & ".lic"
+        Dim folderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\" & Application.ProductName
+        Dim licenseName As String = Encrypt(Application.ProductName) & ".lic"
         Dim fileName As String = EncodeSpecialChars(licenseName)
         If Not Directory.Exists(folderPath) Then
             Directory.CreateDirectory(folderPath)
         End If
-        Return folderPath & "\" & fileName.ToString()
+        Return folderPath & "\" & fileName
     End Function
 
     Private Shared Function Decrypt(ByVal text As String) As String
@@ -36,15 +36,15 @@ Friend Class LicenseStore
         Return EncryptString(text, TextDecoder.EncryptPassPhrase, TextDecoder.EncryptSaltValue, TextDecoder.EncryptHashAlgorithm, 1024, TextDecoder.EncryptInitVector, 256)
     End Function
 
-    Friend Shared Function WriteLicense(ByVal Crypto As String) As Integer
-        Dim folderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\" & Application.ProductName.ToString()
-        Dim licenseName As String = Encrypt(Application.ProductName.ToString()) & ".lic"
+    Friend Shared Function WriteLicense(ByVal settings As String) As Integer
+        Dim folderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\" & Application.ProductName
+        Dim licenseName As String = Encrypt(Application.ProductName) & ".lic"
         Dim fileName As String = EncodeSpecialChars(licenseName)
         If Not File.Exists(folderPath & "\" & fileName) Then
-            File.WriteAllText(folderPath & "\" & fileName, EncodeSpecialChars(Encrypt(Crypto)))
+            File.WriteAllText(folderPath & "\" & fileName, EncodeSpecialChars(Encrypt(settings)))
         Else
             File.Delete(folderPath & "\" & fileName)
-            File.WriteAllText(folderPath & "\" & fileName, EncodeSpecialChars(Encrypt(Crypto)))
+            File.WriteAllText(folderPath & "\" & fileName, EncodeSpecialChars(Encrypt(settings)))
         End If
         Return 44
     End Function
@@ -54,7 +54,7 @@ Friend Class LicenseStore
         Dim content As String = ""
         If File.Exists(filePath) Then
             content = DecodeSpecialChars(File.ReadAllText(filePath))
-            result = Decrypt(DecodeSpecialChars(content.ToString().Trim()))
+            result = Decrypt(DecodeSpecialChars(content.Trim()))
         End If
         Return result
     End Function
