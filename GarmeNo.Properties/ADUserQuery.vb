@@ -318,17 +318,17 @@ Friend Class ADUserQuery
 
                 Dim lRetVal As Long = 0
 
-                Dim lrgeInt As ActiveDs.IADsLargeInteger
+                Dim largeInt As ActiveDs.IADsLargeInteger
                 ' The value is expected to be the COM large-integer object returned for
                 ' large-integer attributes. Any other type fails the conversion here and surfaces
                 ' as the wrapped exception.
-                lrgeInt = objTmpDirectoryEntry.Properties(PropertyName).Value
+                largeInt = objTmpDirectoryEntry.Properties(PropertyName).Value
 
                 ' LowPart is a signed Int32, so the mask turns it into its unsigned 32-bit value
                 ' before adding. For example, HighPart 1 and LowPart -1 give 4294967296 +
                 ' 4294967295 = 8589934591. The widest result is 2^63 - 1, which still fits in a
                 ' Long.
-                lRetVal = lrgeInt.HighPart * 4294967296L + (lrgeInt.LowPart And &HFFFFFFFFL)
+                lRetVal = largeInt.HighPart * 4294967296L + (largeInt.LowPart And &HFFFFFFFFL)
 
                 Return lRetVal
             Else
@@ -606,18 +606,18 @@ Friend Class ADUserQuery
             Dim objTmpDirectoryEntry As System.DirectoryServices.DirectoryEntry = objSearchResult.GetDirectoryEntry
 
             Try
-                Dim lrgeInt As ActiveDs.IADsLargeInteger
-                lrgeInt = New ActiveDs.LargeInteger
+                Dim largeInt As ActiveDs.IADsLargeInteger
+                largeInt = New ActiveDs.LargeInteger
                 ' The arithmetic shift keeps the sign, so the high half is always within Int32
                 ' range. A negative Value gives a negative HighPart.
-                lrgeInt.HighPart = CInt(Value >> 32)
+                largeInt.HighPart = CInt(Value >> 32)
                 ' Reinterprets the low 32 bits as a signed Int32 so CInt cannot overflow. For
                 ' example, low bits 0xFFFFFFFF = 4294967295, Xor 0x80000000 gives 2147483647, and
                 ' minus 2147483648 gives -1. This is the exact inverse of the masking done in
                 ' GetLargeIntProperty.
-                lrgeInt.LowPart = CInt(((Value And &HFFFFFFFFL) Xor &H80000000L) - &H80000000L)
+                largeInt.LowPart = CInt(((Value And &HFFFFFFFFL) Xor &H80000000L) - &H80000000L)
                 ' Assigning Value replaces all existing values with this single large integer.
-                objTmpDirectoryEntry.Properties(PropertyName).Value = lrgeInt
+                objTmpDirectoryEntry.Properties(PropertyName).Value = largeInt
 
                 objTmpDirectoryEntry.CommitChanges()
             Catch ex2 As Exception

@@ -76,11 +76,11 @@ Public Class ActiveDirectoryHelper
             ' If several match, only the first is used.
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
-            If ComputerEntry.Properties.Contains(PropertyName) Then
+            Dim computerDirEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            If computerDirEntry.Properties.Contains(PropertyName) Then
                 ' Only value 0 is returned; further values of a multi-valued attribute are
                 ' dropped.
-                Return ComputerEntry.Properties(PropertyName)(0).ToString
+                Return computerDirEntry.Properties(PropertyName)(0).ToString
             Else
                 Return String.Empty
             End If
@@ -215,10 +215,10 @@ Public Class ActiveDirectoryHelper
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
-            If ComputerEntry.Properties.Contains(PropertyName) Then
+            Dim computerDirEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            If computerDirEntry.Properties.Contains(PropertyName) Then
                 ' The cast expects the attribute to hold a single byte array value.
-                Dim propval As Byte() = CType(ComputerEntry.Properties(PropertyName).Value, Byte())
+                Dim propval As Byte() = CType(computerDirEntry.Properties(PropertyName).Value, Byte())
                 Return propval
             Else
                 Return New Byte() {}
@@ -338,12 +338,12 @@ Public Class ActiveDirectoryHelper
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
-            If ComputerEntry.Properties.Contains(PropertyName) Then
+            Dim computerDirEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            If computerDirEntry.Properties.Contains(PropertyName) Then
                 Dim propval As Long = 0
                 ' The bound entry exposes such attributes as a COM large-integer object with two
                 ' 32-bit halves, not as a Long.
-                Dim largeInt As ActiveDs.IADsLargeInteger = CType(ComputerEntry.Properties(PropertyName).Value, ActiveDs.IADsLargeInteger)
+                Dim largeInt As ActiveDs.IADsLargeInteger = CType(computerDirEntry.Properties(PropertyName).Value, ActiveDs.IADsLargeInteger)
 
                 ' LowPart is a signed Int32, and masking it after widening yields its unsigned
                 ' value. Example: HighPart 1 and LowPart -1 give 4294967296 + 4294967295 =
@@ -406,18 +406,18 @@ Public Class ActiveDirectoryHelper
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            Dim computerDirEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             Try
                 ' When values exist, only value 0 is replaced and any further values stay.
                 ' Otherwise the value is added as the first.
-                If ComputerEntry.Properties(PropertyName).Count > 0 Then
-                    ComputerEntry.Properties(PropertyName)(0) = Value
+                If computerDirEntry.Properties(PropertyName).Count > 0 Then
+                    computerDirEntry.Properties(PropertyName)(0) = Value
                 Else
-                    ComputerEntry.Properties(PropertyName).Add(Value)
+                    computerDirEntry.Properties(PropertyName).Add(Value)
                 End If
 
                 ' Nothing reaches the directory until this call.
-                ComputerEntry.CommitChanges()
+                computerDirEntry.CommitChanges()
             Catch ex As Exception
                 ' The outer Catch wraps this again, so the final message reads
                 ' "[ADQueryComputer].[SetStringProperty].[Error occured while setting property.
@@ -484,13 +484,13 @@ Public Class ActiveDirectoryHelper
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            Dim computerDirEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             Try
                 ' Clearing first makes the write replace existing values instead of appending to
                 ' them.
-                ComputerEntry.Properties(PropertyName).Clear()
-                ComputerEntry.Properties(PropertyName).Add(Value)
-                ComputerEntry.CommitChanges()
+                computerDirEntry.Properties(PropertyName).Clear()
+                computerDirEntry.Properties(PropertyName).Add(Value)
+                computerDirEntry.CommitChanges()
             Catch ex As Exception
                 Throw New Exception("Error Occured While Setting Property. " + ex.Message)
             End Try
@@ -552,14 +552,14 @@ Public Class ActiveDirectoryHelper
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            Dim computerDirEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             Try
                 ' Split drops empty pieces. "a|b|", as the getter returns it, gives "a" and "b",
                 ' and an empty Value gives none. A single value cannot contain "|".
                 Dim propval As Object() = Value.Split(New Char() {"|"c}, StringSplitOptions.RemoveEmptyEntries)
-                ComputerEntry.Properties(PropertyName).Clear()
-                ComputerEntry.Properties(PropertyName).AddRange(propval)
-                ComputerEntry.CommitChanges()
+                computerDirEntry.Properties(PropertyName).Clear()
+                computerDirEntry.Properties(PropertyName).AddRange(propval)
+                computerDirEntry.CommitChanges()
             Catch ex As Exception
                 Throw New Exception("Error Occured While Setting Property. " + ex.Message)
             End Try
@@ -622,7 +622,7 @@ Public Class ActiveDirectoryHelper
 
             searchResultCollection = dirSearcher.FindAll()
             Dim searchResult As SearchResult = searchResultCollection(0)
-            Dim ComputerEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
+            Dim computerDirEntry As DirectoryEntry = searchResult.GetDirectoryEntry()
             Try
                 Dim largeInt As ActiveDs.LargeInteger = New ActiveDs.LargeInteger
                 ' The shift is arithmetic, so the high half always fits an Int32 and keeps the
@@ -634,8 +634,8 @@ Public Class ActiveDirectoryHelper
                 largeInt.LowPart = BitConverter.ToInt32(BitConverter.GetBytes(Value And &HFFFFFFFFL), 0)
 
                 ' Assigning Value replaces whatever the attribute held.
-                ComputerEntry.Properties(PropertyName).Value = largeInt
-                ComputerEntry.CommitChanges()
+                computerDirEntry.Properties(PropertyName).Value = largeInt
+                computerDirEntry.CommitChanges()
 
             Catch ex As Exception
                 Throw New Exception("Error occured while setting property. " + ex.Message)

@@ -83,95 +83,95 @@ Public Class ContactBrowser
             System.Windows.Forms.Cursor.Current = Cursors.AppStarting
 
             cUser.txtFN.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.FirstName, _
-             Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
-            cUser.txtInitials.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Intials, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+             Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
+            cUser.txtInitials.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Initials, _
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtLN.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.LastName, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtDisplayName.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.DisplayName, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtDescription.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Description, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtOffice.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Office, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtPhone.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Phone, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtEmail.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Email, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtURL.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Url, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtAddress.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Street_Address, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtPoBox.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.PO_Box, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
-            ' "l" and "c" are passed as raw attribute names. The save path at 502 and 508 must use
-            ' the same names.
+            ' "l" and "c" are passed as raw attribute names. The save path below must use the same
+            ' names.
             cUser.txtCity.Text = ActiveDirectoryAttributes.GetStringProperty("l", _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtState.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.State, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtPostal.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Postal_Code, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.cmbCountry.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Country, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString _
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password) _
             + "," + ActiveDirectoryAttributes.GetStringProperty("c", _
-             Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+             Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtHomePhone.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Home_Phone, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtPager.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Pager, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtMobile.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.MobilePhone, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtFax.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Fax, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtSipPhone.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.SIP_Phone, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             ' split the combined user attributes (msn, skype and others)
             Try
                 Dim userAttributeValues As String() = Regex.Split(ActiveDirectoryAttributes.GetStringProperty(UserAttributes.UserAttributes, _
-                Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString, "@@")
-                cUser.txtMSN.Text = userAttributeValues(0).ToString
-                cUser.txtSkype.Text = userAttributeValues(1).ToString
-                cUser.txtYM.Text = userAttributeValues(2).ToString
-                cUser.dtpBirthday.Text = userAttributeValues(3).ToString
-                cUser.txtCarPark.Text = userAttributeValues(4).ToString
-                cUser.txtNric.Text = userAttributeValues(5).ToString
-                cUser.txtCompanyReg.Text = userAttributeValues(6).ToString
-                cUser.txtCompanyType.Text = userAttributeValues(7).ToString
-                cUser.txtCarplate.Text = userAttributeValues(8).ToString
+                Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password), "@@")
+                cUser.txtMSN.Text = userAttributeValues(0)
+                cUser.txtSkype.Text = userAttributeValues(1)
+                cUser.txtYM.Text = userAttributeValues(2)
+                cUser.dtpBirthday.Text = userAttributeValues(3)
+                cUser.txtCarPark.Text = userAttributeValues(4)
+                cUser.txtNric.Text = userAttributeValues(5)
+                cUser.txtCompanyReg.Text = userAttributeValues(6)
+                cUser.txtCompanyType.Text = userAttributeValues(7)
+                cUser.txtCarplate.Text = userAttributeValues(8)
             Catch
             End Try
 
             cUser.txtCompany.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Company, _
-                     Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                     Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtTitle.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Title, _
-                     Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                     Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtDepartment.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Department, _
-                     Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                     Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             cUser.txtNotes.Text = ActiveDirectoryAttributes.GetStringProperty(UserAttributes.Notes, _
-                 Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password).ToString
+                 Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
 
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
@@ -180,61 +180,61 @@ Public Class ContactBrowser
             ' Only OK writes anything back. Cancel discards all edits.
             If cUser.DialogResult = Windows.Forms.DialogResult.OK Then
                 _Status = "Commiting the changes to account " _
-                + Me.listView1.SelectedItems(0).Text.ToString + "..."
+                + Me.listView1.SelectedItems(0).Text + "..."
                 Try
                     System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-                    SaveChanges(UserAttributes.FirstName, cUser.txtFN.Text.ToString)
-                    SaveChanges(UserAttributes.Intials, cUser.txtInitials.Text.ToString)
-                    SaveChanges(UserAttributes.LastName, cUser.txtLN.Text.ToString)
-                    SaveChanges(UserAttributes.DisplayName, cUser.txtDisplayName.Text.ToString)
-                    SaveChanges(UserAttributes.Description, cUser.txtDescription.Text.ToString)
-                    SaveChanges(UserAttributes.Office, cUser.txtOffice.Text.ToString)
-                    SaveChanges(UserAttributes.Phone, cUser.txtPhone.Text.ToString)
-                    SaveChanges(UserAttributes.Email, cUser.txtEmail.Text.ToString)
-                    SaveChanges(UserAttributes.Url, cUser.txtURL.Text.ToString)
-                    SaveChanges(UserAttributes.Street_Address, cUser.txtAddress.Text.ToString)
-                    SaveChanges(UserAttributes.PO_Box, cUser.txtPoBox.Text.ToString)
-                    SaveChanges("l", cUser.txtCity.Text.ToString)
-                    SaveChanges(UserAttributes.State, cUser.txtState.Text.ToString)
-                    SaveChanges(UserAttributes.Postal_Code, cUser.txtPostal.Text.ToString)
+                    SaveChanges(UserAttributes.FirstName, cUser.txtFN.Text)
+                    SaveChanges(UserAttributes.Initials, cUser.txtInitials.Text)
+                    SaveChanges(UserAttributes.LastName, cUser.txtLN.Text)
+                    SaveChanges(UserAttributes.DisplayName, cUser.txtDisplayName.Text)
+                    SaveChanges(UserAttributes.Description, cUser.txtDescription.Text)
+                    SaveChanges(UserAttributes.Office, cUser.txtOffice.Text)
+                    SaveChanges(UserAttributes.Phone, cUser.txtPhone.Text)
+                    SaveChanges(UserAttributes.Email, cUser.txtEmail.Text)
+                    SaveChanges(UserAttributes.Url, cUser.txtURL.Text)
+                    SaveChanges(UserAttributes.Street_Address, cUser.txtAddress.Text)
+                    SaveChanges(UserAttributes.PO_Box, cUser.txtPoBox.Text)
+                    SaveChanges("l", cUser.txtCity.Text)
+                    SaveChanges(UserAttributes.State, cUser.txtState.Text)
+                    SaveChanges(UserAttributes.Postal_Code, cUser.txtPostal.Text)
                     ' A two-letter code after a comma is split off. For "France,FR" (length 9),
                     ' Country gets Substring(0, 6) = "France" and c gets Substring(7, 2) = "FR".
                     ' A name without a comma, as chosen from the list, is saved as Country alone;
                     ' any other text with a comma, such as "France," or ",", saves nothing.
                     If cUser.cmbCountry.Text.Length > 3 AndAlso _
                         cUser.cmbCountry.Text.Chars(cUser.cmbCountry.Text.Length - 3) = ","c Then
-                        SaveChanges(UserAttributes.Country, cUser.cmbCountry.Text.ToString.Substring(0, _
+                        SaveChanges(UserAttributes.Country, cUser.cmbCountry.Text.Substring(0, _
                                     cUser.cmbCountry.Text.Length - 3))
-                        SaveChanges("c", cUser.cmbCountry.Text.ToString.Substring( _
+                        SaveChanges("c", cUser.cmbCountry.Text.Substring( _
                                             cUser.cmbCountry.Text.Length - 2, 2))
                     ElseIf cUser.cmbCountry.Text.IndexOf(","c) < 0 Then
-                        SaveChanges(UserAttributes.Country, cUser.cmbCountry.Text.ToString)
+                        SaveChanges(UserAttributes.Country, cUser.cmbCountry.Text)
                     End If
-                    SaveChanges(UserAttributes.Home_Phone, cUser.txtHomePhone.Text.ToString)
-                    SaveChanges(UserAttributes.Pager, cUser.txtPager.Text.ToString)
-                    SaveChanges(UserAttributes.MobilePhone, cUser.txtMobile.Text.ToString)
-                    SaveChanges(UserAttributes.Fax, cUser.txtFax.Text.ToString)
-                    SaveChanges(UserAttributes.SIP_Phone, cUser.txtSipPhone.Text.ToString)
+                    SaveChanges(UserAttributes.Home_Phone, cUser.txtHomePhone.Text)
+                    SaveChanges(UserAttributes.Pager, cUser.txtPager.Text)
+                    SaveChanges(UserAttributes.MobilePhone, cUser.txtMobile.Text)
+                    SaveChanges(UserAttributes.Fax, cUser.txtFax.Text)
+                    SaveChanges(UserAttributes.SIP_Phone, cUser.txtSipPhone.Text)
 
                     ' string up the user data 
                     Dim userdata As String = String.Empty
                     ' Every value is followed by "@@", including the last. A split on read
                     ' therefore gives one trailing empty part, and indexes 0-8 still line up.
-                    userdata = cUser.txtMSN.Text.ToString + "@@"
-                    userdata += cUser.txtSkype.Text.ToString + "@@"
-                    userdata += cUser.txtYM.Text.ToString + "@@"
-                    userdata += cUser.dtpBirthday.Text.ToString + "@@"
-                    userdata += cUser.txtCarPark.Text.ToString + "@@"
-                    userdata += cUser.txtNric.Text.ToString + "@@"
-                    userdata += cUser.txtCompanyReg.Text.ToString + "@@"
-                    userdata += cUser.txtCompanyType.Text.ToString + "@@"
-                    userdata += cUser.txtCarplate.Text.ToString + "@@"
-                    SaveChanges(UserAttributes.UserAttributes, userdata.ToString)
+                    userdata = cUser.txtMSN.Text + "@@"
+                    userdata += cUser.txtSkype.Text + "@@"
+                    userdata += cUser.txtYM.Text + "@@"
+                    userdata += cUser.dtpBirthday.Text + "@@"
+                    userdata += cUser.txtCarPark.Text + "@@"
+                    userdata += cUser.txtNric.Text + "@@"
+                    userdata += cUser.txtCompanyReg.Text + "@@"
+                    userdata += cUser.txtCompanyType.Text + "@@"
+                    userdata += cUser.txtCarplate.Text + "@@"
+                    SaveChanges(UserAttributes.UserAttributes, userdata)
 
-                    SaveChanges(UserAttributes.Company, cUser.txtCompany.Text.ToString)
-                    SaveChanges(UserAttributes.Title, cUser.txtTitle.Text.ToString)
-                    SaveChanges(UserAttributes.Department, cUser.txtDepartment.Text.ToString)
-                    SaveChanges(UserAttributes.Notes, cUser.txtNotes.Text.ToString)
+                    SaveChanges(UserAttributes.Company, cUser.txtCompany.Text)
+                    SaveChanges(UserAttributes.Title, cUser.txtTitle.Text)
+                    SaveChanges(UserAttributes.Department, cUser.txtDepartment.Text)
+                    SaveChanges(UserAttributes.Notes, cUser.txtNotes.Text)
 
                     System.Windows.Forms.Cursor.Current = Cursors.Default
                     ' SaveChanges shows each attribute that failed and marks the status, so
@@ -258,8 +258,8 @@ Public Class ContactBrowser
     Private Sub SaveChanges(ByVal userAttribute As String, ByVal userAttributeValue As String)
         If userAttributeValue.Length > 0 Then
             Try
-                ActiveDirectoryAttributes.SetStringProperty(userAttribute.ToString, userAttributeValue.ToString, _
-                             Me.listView1.SelectedItems(0).Text.ToString, _Domain, _Username, _Password)
+                ActiveDirectoryAttributes.SetStringProperty(userAttribute, userAttributeValue, _
+                             Me.listView1.SelectedItems(0).Text, _Domain, _Username, _Password)
             Catch ex As Exception
                 _Status = "error."
                 MessageBox.Show(ex.Message, String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -274,7 +274,7 @@ Public Class ContactBrowser
 
         Try
             Dim result As DialogResult = MessageBox.Show("Are you sure, you want remove the account " _
-                        + Me.listView1.SelectedItems(0).Text.ToString + " from the domain's central address book?", _
+                        + Me.listView1.SelectedItems(0).Text + " from the domain's central address book?", _
                         String.Empty, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
             If result = DialogResult.Yes Then

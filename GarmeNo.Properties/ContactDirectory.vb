@@ -44,7 +44,7 @@ Class ContactDirectory
         Return value.Replace("\", "\5c").Replace("*", "\2a").Replace("(", "\28").Replace(")", "\29").Replace(ChrW(0), "\00")
     End Function
 
-    Private Function FindContactByGroupName(ByVal groupName As String) As DirectoryEntry
+    Private Function FindGroup(ByVal groupName As String) As DirectoryEntry
         Dim dirEntry As DirectoryEntry = GetDirectoryEntry()
         Dim dirSearcher As New DirectorySearcher()
         dirSearcher.SearchRoot = dirEntry
@@ -57,7 +57,7 @@ Class ContactDirectory
         Return Nothing
     End Function
 
-    Private Function FindContactByContactName(ByVal contactName As String) As DirectoryEntry
+    Private Function FindContact(ByVal contactName As String) As DirectoryEntry
         Dim dirEntry As DirectoryEntry = GetDirectoryEntry()
         Dim dirSearcher As New DirectorySearcher()
         dirSearcher.SearchRoot = dirEntry
@@ -165,7 +165,7 @@ Class ContactDirectory
     End Function
 
     Public Function GetGroupMembers(ByVal groupName As String) As List(Of Contact)
-        Dim groupEntry As DirectoryEntry = FindContactByGroupName(groupName)
+        Dim groupEntry As DirectoryEntry = FindGroup(groupName)
         If groupEntry Is Nothing Then Return New List(Of Contact)()
         Dim groupDistinguishedName As String = groupEntry.Properties("distinguishedName")(0).ToString()
         Dim contacts As List(Of Contact) = New List(Of Contact)()
@@ -189,7 +189,7 @@ Class ContactDirectory
     End Function
 
     Public Sub DeleteContact(ByVal contactName As String)
-        Dim contactEntry As DirectoryEntry = FindContactByContactName(contactName)
+        Dim contactEntry As DirectoryEntry = FindContact(contactName)
         If contactEntry Is Nothing Then Return
         If contactEntry.Parent IsNot Nothing Then
             Dim containerEntry As DirectoryEntry = contactEntry.Parent
@@ -258,25 +258,25 @@ Class ContactDirectory
 #Region "Group Method"
 
     Public Sub AddContactToGroup(ByVal contactName As String, ByVal groupName As String)
-        Dim adGroupEntry As DirectoryEntry = FindContactByGroupName(groupName)
+        Dim adGroupEntry As DirectoryEntry = FindGroup(groupName)
 
         ' find contact by name
-        Dim adContactEntry As DirectoryEntry = FindContactByContactName(contactName)
+        Dim adContactEntry As DirectoryEntry = FindContact(contactName)
         If adGroupEntry Is Nothing OrElse adContactEntry Is Nothing Then Return
 
-        adGroupEntry.Invoke("Add", New Object(0) {adContactEntry.Path.ToString()})
+        adGroupEntry.Invoke("Add", New Object(0) {adContactEntry.Path})
         adGroupEntry.Close()
         adContactEntry.Close()
     End Sub
 
     Public Sub RemoveContactFromGroup(ByVal contactName As String, ByVal groupName As String)
-        Dim adGroupEntry As DirectoryEntry = FindContactByGroupName(groupName)
+        Dim adGroupEntry As DirectoryEntry = FindGroup(groupName)
 
         ' find contact by name
-        Dim adContactEntry As DirectoryEntry = FindContactByContactName(contactName)
+        Dim adContactEntry As DirectoryEntry = FindContact(contactName)
         If adGroupEntry Is Nothing OrElse adContactEntry Is Nothing Then Return
 
-        adGroupEntry.Invoke("Remove", New Object(0) {adContactEntry.Path.ToString()})
+        adGroupEntry.Invoke("Remove", New Object(0) {adContactEntry.Path})
         adGroupEntry.Close()
         adContactEntry.Close()
     End Sub

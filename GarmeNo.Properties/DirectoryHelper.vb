@@ -85,13 +85,13 @@ Friend Class DirectoryHelper
         If searchRoot Is Nothing Then
             Return Nothing
         End If
-        Dim List As New ArrayList
+        Dim names As New ArrayList
         For Each child As DirectoryEntry In searchRoot.Children
             If child.Name = type Then
-                For Each l As DirectoryEntry In child.Children
-                    List.Add(CStr(l.Properties("name").Value))
+                For Each member As DirectoryEntry In child.Children
+                    names.Add(CStr(member.Properties("name").Value))
                 Next
-                Return List
+                Return names
             End If
         Next
         Return Nothing
@@ -218,7 +218,6 @@ Friend Class DirectoryHelper
     ''' belongs to the name; text not starting with "CN=" is returned unchanged.
     ''' </summary>
     Public Shared Function ExtractCommonName(ByVal adObject As String) As String
-        Dim ie As Integer = adObject.IndexOf("="c)
         Dim ic As Integer = adObject.IndexOf(","c)
         While ic > 0 AndAlso adObject.Chars(ic - 1) = "\"c
             ic = adObject.IndexOf(","c, ic + 1)

@@ -21,7 +21,7 @@ Public Class DirectoryManager
     ''' Windows negotiate Kerberos or NTLM with the stored credentials. Each call returns a new
     ''' entry that the caller owns.
     ''' </summary>
-    Private Function CreatePrincipalContext() As DirectoryEntry
+    Private Function GetDirectoryEntry() As DirectoryEntry
         Return New DirectoryEntry(_domainName, _userName, _password, AuthenticationTypes.Secure)
     End Function
 
@@ -64,7 +64,7 @@ Public Class DirectoryManager
     ''' containers, and then whichever entry the server returns first wins.
     ''' </summary>
     Private Function FindGroup(ByVal cn As String) As DirectoryEntry
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = TextDecoder.GroupFilterStart + EscapeFilterValue(cn) + TextDecoder.GroupFilterEnd
@@ -75,7 +75,7 @@ Public Class DirectoryManager
     End Function
 
     Private Function FindUser(ByVal cn As String) As DirectoryEntry
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = TextDecoder.UserFilterStart + EscapeFilterValue(cn) + TextDecoder.UserFilterEnd
@@ -86,7 +86,7 @@ Public Class DirectoryManager
     End Function
 
     Private Function FindContact(ByVal cn As String) As DirectoryEntry
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = TextDecoder.ContactFilterStart + EscapeFilterValue(cn) + TextDecoder.ContactFilterEnd
@@ -105,9 +105,9 @@ Public Class DirectoryManager
     ''' string.
     ''' </summary>
     Private Function GetGroupInfo(ByVal de As DirectoryEntry) As DirectoryGroup
-        Dim [type] As New DirectoryGroup(GetProperty(de, TextDecoder.GroupGetName))
-        [type].Description = GetProperty(de, TextDecoder.GroupGetDescription)
-        Return [type]
+        Dim group As New DirectoryGroup(GetProperty(de, TextDecoder.GroupGetName))
+        group.Description = GetProperty(de, TextDecoder.GroupGetDescription)
+        Return group
     End Function
 
     Private Sub SetComputerProperties(ByVal de As DirectoryEntry, ByVal computer As ComputerEntry)
@@ -115,9 +115,9 @@ Public Class DirectoryManager
     End Sub
 
     Private Function GetComputerInfo(ByVal de As DirectoryEntry) As ComputerEntry
-        Dim [type] As New ComputerEntry(GetProperty(de, TextDecoder.ComputerGetName))
-        [type].Description = GetProperty(de, TextDecoder.ComputerGetDescription)
-        Return [type]
+        Dim computer As New ComputerEntry(GetProperty(de, TextDecoder.ComputerGetName))
+        computer.Description = GetProperty(de, TextDecoder.ComputerGetDescription)
+        Return computer
     End Function
 
     Private Function GetContactInfo(ByVal de As DirectoryEntry) As Contact
@@ -245,7 +245,7 @@ Public Class DirectoryManager
     ''' </summary>
     Public Function GetADGroup(ByVal groupName As String) As DirectoryGroup
         Dim group As DirectoryGroup = Nothing
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(&(objectClass=group)(cn=" + EscapeFilterValue(groupName) + "))"
@@ -266,13 +266,13 @@ Public Class DirectoryManager
     Public Function ListADGroupUser(ByVal groupName As String) As List(Of DirectoryUser)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         If groupDE Is Nothing Then Return New List(Of DirectoryUser)
-        Dim dsitinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
+        Dim distinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
         Dim contactList As New List(Of DirectoryUser)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         ' objectCategory=person excludes computer accounts, which also carry objectClass=user.
-        adSearcher.Filter = "(&(objectClass=user)(objectCategory=person)(memberOf=" + EscapeFilterValue(dsitinguishedName) + "))"
+        adSearcher.Filter = "(&(objectClass=user)(objectCategory=person)(memberOf=" + EscapeFilterValue(distinguishedName) + "))"
         adSearcher.SearchScope = SearchScope.Subtree
         ' No PageSize is set, so the number of results is capped by the server's size limit.
         Dim resultColl As SearchResultCollection = Nothing
@@ -295,15 +295,15 @@ Public Class DirectoryManager
     ''' Runs the same member query as ListADGroupUser, but maps each result into a Contact instead
     ''' of a DirectoryUser.
     ''' </summary>
-    Friend Function ListADGroupUserForLicense(ByVal groupName As String) As List(Of Contact)
+    Friend Function ListADGroupContact(ByVal groupName As String) As List(Of Contact)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         If groupDE Is Nothing Then Return New List(Of Contact)
-        Dim dsitinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
+        Dim distinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
         Dim contactList As New List(Of Contact)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
-        adSearcher.Filter = "(&(objectClass=user)(objectCategory=person)(memberOf=" + EscapeFilterValue(dsitinguishedName) + "))"
+        adSearcher.Filter = "(&(objectClass=user)(objectCategory=person)(memberOf=" + EscapeFilterValue(distinguishedName) + "))"
         adSearcher.SearchScope = SearchScope.Subtree
         Dim resultColl As SearchResultCollection = Nothing
         Try
@@ -323,7 +323,7 @@ Public Class DirectoryManager
 
     Public Function ListADGroup() As List(Of DirectoryGroup)
         Dim groupList As New List(Of DirectoryGroup)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(objectClass=group)"
@@ -346,7 +346,7 @@ Public Class DirectoryManager
 
     Public Function ListADGroup(ByVal containerName As String) As List(Of DirectoryGroup)
         Dim groupList As New List(Of DirectoryGroup)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(OU=" + EscapeFilterValue(containerName) + ")"
@@ -376,7 +376,7 @@ Public Class DirectoryManager
     ''' exists, nothing is created. The group name goes into the RDN unescaped.
     ''' </summary>
     Public Sub CreateADGroup(ByVal group As DirectoryGroup)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(cn=Users)"
@@ -402,7 +402,7 @@ Public Class DirectoryManager
     ''' created.
     ''' </summary>
     Public Sub CreateADGroup(ByVal group As DirectoryGroup, ByVal OUName As String)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(OU=" + EscapeFilterValue(OUName) + ")"
@@ -451,7 +451,7 @@ Public Class DirectoryManager
     ''' Only the description is written. If the group is not found, nothing is updated.
     ''' </summary>
     Public Sub UpdateADGroup(ByVal group As DirectoryGroup)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(&(objectClass=group)(cn=" + EscapeFilterValue(group.GroupName) + "))"
@@ -468,7 +468,7 @@ Public Class DirectoryManager
 
     Friend Function ListADComputer() As List(Of ComputerEntry)
         Dim computerList As New List(Of ComputerEntry)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(objectClass=computer)"
@@ -497,13 +497,13 @@ Public Class DirectoryManager
     Friend Function ListADGroupComputer(ByVal groupName As String) As List(Of ComputerEntry)
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         If groupDE Is Nothing Then Return New List(Of ComputerEntry)
-        Dim dsitinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
+        Dim distinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
         Dim computerList As New List(Of ComputerEntry)
-        Dim rootEntry As DirectoryEntry = CreatePrincipalContext()
+        Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
         ' Matches only computers that are direct members of the group.
-        adSearcher.Filter = "(&(objectClass=computer)(memberOf=" + EscapeFilterValue(dsitinguishedName) + "))"
+        adSearcher.Filter = "(&(objectClass=computer)(memberOf=" + EscapeFilterValue(distinguishedName) + "))"
         adSearcher.SearchScope = SearchScope.Subtree
         Dim resultColl As SearchResultCollection = Nothing
         Try
@@ -531,7 +531,7 @@ Public Class DirectoryManager
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         Dim userDE As DirectoryEntry = FindContact(contactName)
         If groupDE Is Nothing OrElse userDE Is Nothing Then Return
-        groupDE.Invoke("Add", New Object() {userDE.Path.ToString()})
+        groupDE.Invoke("Add", New Object() {userDE.Path})
         groupDE.Close()
         userDE.Close()
     End Sub
@@ -543,7 +543,7 @@ Public Class DirectoryManager
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         Dim userDE As DirectoryEntry = FindContact(contactName)
         If groupDE Is Nothing OrElse userDE Is Nothing Then Return
-        groupDE.Invoke("Remove", New Object() {userDE.Path.ToString()})
+        groupDE.Invoke("Remove", New Object() {userDE.Path})
         groupDE.Close()
         userDE.Close()
     End Sub
@@ -555,7 +555,7 @@ Public Class DirectoryManager
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         Dim userDE As DirectoryEntry = FindUser(userName)
         If groupDE Is Nothing OrElse userDE Is Nothing Then Return
-        groupDE.Invoke("Add", New Object() {userDE.Path.ToString()})
+        groupDE.Invoke("Add", New Object() {userDE.Path})
         groupDE.Close()
         userDE.Close()
     End Sub
@@ -564,7 +564,7 @@ Public Class DirectoryManager
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         Dim userDE As DirectoryEntry = FindUser(userName)
         If groupDE Is Nothing OrElse userDE Is Nothing Then Return
-        groupDE.Invoke("Remove", New Object() {userDE.Path.ToString()})
+        groupDE.Invoke("Remove", New Object() {userDE.Path})
         groupDE.Close()
         userDE.Close()
     End Sub

@@ -5,7 +5,7 @@ Namespace Global.DomainsInfo.DomainsInfo
     ''' </summary>
     Friend NotInheritable Class UserAttributes
         Friend Const FirstName As String = "givenName"
-        Friend Const Intials As String = "initials"
+        Friend Const Initials As String = "initials"
         Friend Const LastName As String = "sn"
         Friend Const DisplayName As String = "displayName"
         Friend Const Description As String = "description"

@@ -44,7 +44,7 @@ Public Class DirectoryTests
         manager.DeleteADGroup("No Such Team")
         manager.CreateADGroupContact("Nobody Here", "No Such Team")
         Assert.Equal("Corp Test", manager.ListADGroupUser("Sales Team").Single(Function(u) u.UserName = "Ann Archer").Company)
-        Assert.Equal({"Ann Archer", "Bob Baker"}, manager.ListADGroupUserForLicense("Sales Team").Select(Function(c) c.ContactName).OrderBy(Function(n) n).ToArray())
+        Assert.Equal({"Ann Archer", "Bob Baker"}, manager.ListADGroupContact("Sales Team").Select(Function(c) c.ContactName).OrderBy(Function(n) n).ToArray())
         Assert.Equal("Front desk workstation", manager.ListADComputer().Single(Function(c) c.ComputerName = "WS01").Description)
         Assert.Equal("WS01", manager.ListADGroupComputer("Sales Team").Single().ComputerName)
     End Sub
