@@ -267,7 +267,7 @@ Public Class DirectoryManager
         Dim groupDE As DirectoryEntry = FindGroup(groupName)
         If groupDE Is Nothing Then Return New List(Of DirectoryUser)
         Dim distinguishedName As String = groupDE.Properties("distinguishedName")(0).ToString
-        Dim contactList As New List(Of DirectoryUser)
+        Dim userList As New List(Of DirectoryUser)
         Dim rootEntry As DirectoryEntry = GetDirectoryEntry()
         Dim adSearcher As New DirectorySearcher
         adSearcher.SearchRoot = rootEntry
@@ -281,14 +281,14 @@ Public Class DirectoryManager
 
             If resultColl.Count > 0 Then
                 For Each sr As SearchResult In resultColl
-                    contactList.Add(Me.GetUserInfo(sr.GetDirectoryEntry()))
+                    userList.Add(Me.GetUserInfo(sr.GetDirectoryEntry()))
                 Next
             End If
         Finally
             If resultColl IsNot Nothing Then resultColl.Dispose()
             rootEntry.Close()
         End Try
-        Return contactList
+        Return userList
     End Function
 
     ''' <summary>
@@ -407,13 +407,13 @@ Public Class DirectoryManager
         adSearcher.SearchRoot = rootEntry
         adSearcher.Filter = "(OU=" + EscapeFilterValue(OUName) + ")"
         adSearcher.SearchScope = SearchScope.Subtree
-        Dim adUsers As SearchResult = adSearcher.FindOne()
-        If Not adUsers Is Nothing Then
-            Dim rootUsers As DirectoryEntry = adUsers.GetDirectoryEntry()
-            Dim groupDE As DirectoryEntry = rootUsers.Children.Add("CN=" + group.GroupName, "Group")
+        Dim adOU As SearchResult = adSearcher.FindOne()
+        If Not adOU Is Nothing Then
+            Dim rootOU As DirectoryEntry = adOU.GetDirectoryEntry()
+            Dim groupDE As DirectoryEntry = rootOU.Children.Add("CN=" + group.GroupName, "Group")
             SetGroupProperties(groupDE, group)
-            rootUsers.CommitChanges()
-            rootUsers.Close()
+            rootOU.CommitChanges()
+            rootOU.Close()
             groupDE.CommitChanges()
             groupDE.Close()
         End If
