@@ -33,14 +33,14 @@ Module Program
         request.Load(context.Request.InputStream)
         Dim names As New XmlNamespaceManager(request.NameTable)
         names.AddNamespace("v", "CheckForNewVersion")
-        Dim call1 As XmlElement = CType(request.SelectSingleNode("//v:CheckAllVersion | //v:CheckVersion", names), XmlElement)
+        Dim soapCall As XmlElement = CType(request.SelectSingleNode("//v:CheckAllVersion | //v:CheckVersion", names), XmlElement)
         Dim status As Integer = 200
         Dim body As String
         Dim held As IEnumerable(Of Version) = Nothing
-        If call1 Is Nothing Then
+        If soapCall Is Nothing Then
             held = Nothing
-        ElseIf call1.LocalName = "CheckAllVersion" Then
-            Dim product As XmlNode = call1.SelectSingleNode("v:o_l", names)
+        ElseIf soapCall.LocalName = "CheckAllVersion" Then
+            Dim product As XmlNode = soapCall.SelectSingleNode("v:o_l", names)
             If product IsNot Nothing AndAlso versions.ContainsKey(product.InnerText) Then held = versions(product.InnerText)
         Else
             held = versions.Values.SelectMany(Function(v) v)
@@ -49,7 +49,7 @@ Module Program
             status = 500
             body = "<soap:Fault><faultcode>soap:Client</faultcode><faultstring>Unknown call or product</faultstring></soap:Fault>"
         Else
-            body = String.Format("<{0}Response xmlns=""CheckForNewVersion""><{0}Result>{1}</{0}Result></{0}Response>", call1.LocalName, held.Max())
+            body = String.Format("<{0}Response xmlns=""CheckForNewVersion""><{0}Result>{1}</{0}Result></{0}Response>", soapCall.LocalName, held.Max())
         End If
         Dim reply As Byte() = Text.Encoding.UTF8.GetBytes("<?xml version=""1.0"" encoding=""utf-8""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body>" & body & "</soap:Body></soap:Envelope>")
         context.Response.StatusCode = status
