@@ -71,8 +71,8 @@ Class ActiveDirectoryAttributes
             mResults = mDirSearcher.FindAll()
             ' Only the first match is used. If no user has this CN, indexing the empty collection
             ' throws, and the exception is wrapped below. There is no empty result for that case.
-            Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            Dim firstResult As SearchResult = mResults(0)
+            Dim deResult As DirectoryEntry = firstResult.GetDirectoryEntry
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
                 ' This returns only the first value, so a multi-valued attribute loses every value
@@ -143,8 +143,8 @@ Class ActiveDirectoryAttributes
             mDirSearcher.Filter = "(&(objectClass=user)(CN=" + EscapeLdapFilterValue(ADUserName) + "))"
 
             mResults = mDirSearcher.FindAll()
-            Dim results As SearchResult = mResults(0)
-            Dim props As ResultPropertyCollection = results.Properties
+            Dim firstResult As SearchResult = mResults(0)
+            Dim props As ResultPropertyCollection = firstResult.Properties
 
             Dim resultStr As String = ""
 
@@ -218,8 +218,8 @@ Class ActiveDirectoryAttributes
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
-            Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            Dim firstResult As SearchResult = mResults(0)
+            Dim deResult As DirectoryEntry = firstResult.GetDirectoryEntry
 
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
@@ -293,14 +293,14 @@ Class ActiveDirectoryAttributes
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
-            Dim results As SearchResult = mResults(0)
+            Dim firstResult As SearchResult = mResults(0)
 
             Dim ResultStr As String = ""
             'check if the property exists
-            If results.Properties.Contains(PropertyName) Then
+            If firstResult.Properties.Contains(PropertyName) Then
                 ' Each value is followed by a pipe, including the last one. For example, the
                 ' values "a" and "b" give "a|b|".
-                For Each propValue As [Object] In results.Properties(PropertyName)
+                For Each propValue As [Object] In firstResult.Properties(PropertyName)
                     ResultStr += propValue.ToString & "|"
                 Next
                 Return ResultStr
@@ -364,8 +364,8 @@ Class ActiveDirectoryAttributes
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
-            Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            Dim firstResult As SearchResult = mResults(0)
+            Dim deResult As DirectoryEntry = firstResult.GetDirectoryEntry
 
             'check if the property exists
             If deResult.Properties.Contains(PropertyName) Then
@@ -442,8 +442,8 @@ Class ActiveDirectoryAttributes
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
-            Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            Dim firstResult As SearchResult = mResults(0)
+            Dim deResult As DirectoryEntry = firstResult.GetDirectoryEntry
 
             Try
                 'check if the property exists
@@ -515,8 +515,8 @@ Class ActiveDirectoryAttributes
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
-            Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            Dim firstResult As SearchResult = mResults(0)
+            Dim deResult As DirectoryEntry = firstResult.GetDirectoryEntry
 
             Try
                 ' Clearing first makes the array the only value, replacing every earlier value.
@@ -580,8 +580,8 @@ Class ActiveDirectoryAttributes
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
-            Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            Dim firstResult As SearchResult = mResults(0)
+            Dim deResult As DirectoryEntry = firstResult.GetDirectoryEntry
 
             Try
                 ' Each non-empty pipe-separated piece becomes one value. For example, "a|b|", as
@@ -647,8 +647,8 @@ Class ActiveDirectoryAttributes
             mDirSearcher.SearchScope = SearchScope.Subtree
 
             mResults = mDirSearcher.FindAll()
-            Dim results As SearchResult = mResults(0)
-            Dim deResult As DirectoryEntry = results.GetDirectoryEntry
+            Dim firstResult As SearchResult = mResults(0)
+            Dim deResult As DirectoryEntry = firstResult.GetDirectoryEntry
 
             Try
                 ' A fresh COM large-integer object carries the two 32-bit halves, because the
