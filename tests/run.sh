@@ -16,9 +16,21 @@ cat >"$work/runner/xunit.console.exe.config" <<'XML'
 </configuration>
 XML
 export MONO_IOMAP=all XDG_CONFIG_HOME="$work/config" XDG_DATA_HOME="$work/data"
+run_tests() {
+  xvfb-run -a -s "-screen 0 1024x768x24" mono "$work/runner/xunit.console.exe" \
+    "$root/tests/GarmeNo.Tests/bin/Debug/net48/GarmeNo.Tests.dll" -appdomains required -xml "$work/results.xml"
+}
 status=0
-xvfb-run -a -s "-screen 0 1024x768x24" mono "$work/runner/xunit.console.exe" \
-  "$root/tests/GarmeNo.Tests/bin/Debug/net48/GarmeNo.Tests.dll" -appdomains required -xml "$work/results.xml" || status=$?
+run_tests || status=$?
+# Mono itself can abort a run ("Assertion at exception.c", when Novell.Directory.Ldap aborts its
+# reader thread). Such a run gives no verdict, so it runs once more, on a fresh directory.
+if [ ! -f "$work/results.xml" ]; then
+  echo "Mono aborted the run before the tests finished; running them once more"
+  "$root/stubs/directory/start.sh"
+  rm -rf "$work/config" "$work/data"
+  status=0
+  run_tests || status=$?
+fi
 python3 - "$work/results.xml" <<'PY' || status=1
 import sys, xml.etree.ElementTree as ET
 a = ET.parse(sys.argv[1]).getroot().find("assembly")
